@@ -1,0 +1,561 @@
+Imports System.Text
+Imports WMPLib.WMPPlayState
+Imports Microsoft.VisualBasic.FileIO
+Imports System.Runtime.InteropServices
+Imports Microsoft.Win32
+
+Partial Public Class FormMain
+    Inherits System.Windows.Forms.Form
+
+    ''' <summary>
+    ''' ANSI form of the psapi call: the caller passes a preallocated String buffer and its size,
+    ''' and the return value is the number of characters written.
+    ''' </summary>
+    Private Declare Function GetModuleFileNameExA2 Lib "psapi" Alias "GetModuleFileNameExA" (ByVal hProcess As Integer, ByVal hModule As Integer, ByVal fileName As String, _
+ByVal size As Integer) As Integer
+
+
+    ''' <summary>
+    ''' Steps the begin time back by a tenth of a second. If the begin box still shows its label
+    ''' text, the first press captures the player position instead.
+    ''' </summary>
+    Private Sub RetractStart()
+
+        ' In any play state other than paused, playing or stopped, the nudge does nothing.
+        If GetMediaPlayer.playState = wmppsPaused Or GetMediaPlayer.playState = wmppsPlaying Or GetMediaPlayer.playState = wmppsStopped Then
+            ' A leading digit is what tells a formatted time from the label text that
+            ' ApplyLabelTexts puts in the box.
+            If Not IsNumeric(TextBoxBeginTime.Text.Substring(0, 1)) Then
+                GlobalState.TimeoutSeconds = GetMediaPlayer.Ctlcontrols.currentPosition
+                TextBoxBeginTime.Text = FormatTime(GlobalState.TimeoutSeconds)
+                Exit Sub
+            End If
+            ' The floor of 0.1 keeps the begin time from going below zero.
+            If GlobalState.TimeoutSeconds >= 0.1 Then
+                GlobalState.TimeoutSeconds = GlobalState.TimeoutSeconds - 0.1
+                TextBoxBeginTime.Text = FormatTime(GlobalState.TimeoutSeconds)
+            End If
+
+            ' The list row is rewritten only when both boxes hold times, the source label shows
+            ' the Code11 text and a row is current. ApplyLabelTexts sets that label to the Code52
+            ' text, so this also depends on what sets it later.
+            If IsNumeric(TextBoxBeginTime.Text.Substring(0, 1)) And IsNumeric(TextBoxEndTime.Text.Substring(0, 1)) And LabelSourceText.Text = StringDecoder.GetString(313387335) + CodeTable.Labels(CodeTable.Code11) AndAlso _currentTrackIndex > -1 Then
+                ' The row must be selected first because ListBoxTracks.Text returns the selected
+                ' item's text.
+                ListBoxTracks.SelectedIndex = _currentTrackIndex
+                ' _activationKey is reused here as scratch space for the row's text.
+                _activationKey = ListBoxTracks.Text
+                Dim all As Boolean
+                ' The first three characters are a marker prefix: either the decoded marker
+                ' between two spaces, or three spaces. The marker is kept when the row is rebuilt.
+                If _activationKey.Substring(0, 3) = Space(1) + StringDecoder.GetString(313387388) + Space(1) Then
+                    all = True
+                Else
+                    all = False
+                End If
+                ' Everything from index 24 onward is kept as the row's tail and appended after the
+                ' new times. Rows of 24 characters or fewer are rebuilt with no tail.
+                If _activationKey.Length > 24 Then
+                    _activationKey = _activationKey.Substring(24)
+                    If all = True Then
+                        ' When _isActivated is False, the boxes change but the list row keeps its
+                        ' old times.
+                        If _isActivated = True Then
+
+                            ListBoxTracks.Items(_currentTrackIndex) = Space(1) + StringDecoder.GetString(313387388) + Space(1) + TextBoxBeginTime.Text + StringDecoder.GetString(313379635) + TextBoxEndTime.Text + _activationKey
+
+                        End If
+                    Else
+                        If _isActivated = True Then
+                            ListBoxTracks.Items(_currentTrackIndex) = Space(3) + TextBoxBeginTime.Text + StringDecoder.GetString(313379635) + TextBoxEndTime.Text + _activationKey
+
+                        End If
+
+                    End If
+                Else
+                    If all = True Then
+                        If _isActivated = True Then
+                            ListBoxTracks.Items(_currentTrackIndex) = Space(1) + StringDecoder.GetString(313387388) + Space(1) + TextBoxBeginTime.Text + StringDecoder.GetString(313379635) + TextBoxEndTime.Text
+
+                        End If
+                    Else
+                        If _isActivated = True Then
+                            ListBoxTracks.Items(_currentTrackIndex) = Space(3) + TextBoxBeginTime.Text + StringDecoder.GetString(313379635) + TextBoxEndTime.Text
+
+                        End If
+
+                    End If
+                End If
+
+
+            End If
+        End If
+    End Sub
+
+    Private Sub OnAdvanceStartClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        AdvanceStart(0)
+    End Sub
+
+    Private Sub OnAdvanceStartKeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+        AdvanceStart(0)
+    End Sub
+    ''' <summary>
+    ''' Mode 0 adds a tenth of a second. Any other mode only redraws the current begin time.
+    ''' </summary>
+    Private Sub AdvanceStart(ByVal mode As Int16)
+        If GetMediaPlayer.playState = wmppsPaused Or GetMediaPlayer.playState = wmppsPlaying Or GetMediaPlayer.playState = wmppsStopped Then
+            If Not IsNumeric(TextBoxBeginTime.Text.Substring(0, 1)) Then
+                GlobalState.TimeoutSeconds = GetMediaPlayer.Ctlcontrols.currentPosition
+                TextBoxBeginTime.Text = FormatTime(GlobalState.TimeoutSeconds)
+                Exit Sub
+            End If
+            ' With an end time set, the begin time advances only while it is below the end time.
+            ' Without one, the media duration is the limit.
+            If IsNumeric(TextBoxEndTime.Text.Substring(0, 1)) Then
+                If GlobalState.TimeoutSeconds < GlobalState.DelaySeconds Then
+
+                    If mode = 0 Then
+                        GlobalState.TimeoutSeconds += 0.1
+                    End If
+                    TextBoxBeginTime.Text = FormatTime(GlobalState.TimeoutSeconds)
+                End If
+            Else
+                If GlobalState.TimeoutSeconds < GetMediaPlayer.currentMedia.duration Then
+                    If mode = 0 Then
+                        GlobalState.TimeoutSeconds += 0.1
+                    End If
+                    TextBoxBeginTime.Text = FormatTime(GlobalState.TimeoutSeconds)
+                End If
+
+            End If
+
+            If IsNumeric(TextBoxBeginTime.Text.Substring(0, 1)) And IsNumeric(TextBoxEndTime.Text.Substring(0, 1)) And LabelSourceText.Text = StringDecoder.GetString(313387335) + CodeTable.Labels(CodeTable.Code11) AndAlso _currentTrackIndex > -1 Then
+                ListBoxTracks.SelectedIndex = _currentTrackIndex
+                _activationKey = ListBoxTracks.Text
+                Dim all As Boolean
+                If _activationKey.Substring(0, 3) = Space(1) + StringDecoder.GetString(313387388) + Space(1) Then
+                    all = True
+                Else
+                    all = False
+                End If
+                If _activationKey.Length > 24 Then
+                    _activationKey = _activationKey.Substring(24)
+                    If all = True Then
+                        If _isActivated = True Then
+
+                            ListBoxTracks.Items(_currentTrackIndex) = Space(1) + StringDecoder.GetString(313387388) + Space(1) + TextBoxBeginTime.Text + StringDecoder.GetString(313379635) + TextBoxEndTime.Text + _activationKey
+
+                        End If
+                    Else
+                        If _isActivated = True Then
+                            ListBoxTracks.Items(_currentTrackIndex) = Space(3) + TextBoxBeginTime.Text + StringDecoder.GetString(313379635) + TextBoxEndTime.Text + _activationKey
+
+                        End If
+
+                    End If
+                Else
+                    If all = True Then
+                        If _isActivated = True Then
+                            ListBoxTracks.Items(_currentTrackIndex) = Space(1) + StringDecoder.GetString(313387388) + Space(1) + TextBoxBeginTime.Text + StringDecoder.GetString(313379635) + TextBoxEndTime.Text
+
+                        End If
+                    Else
+                        If _isActivated = True Then
+                            ListBoxTracks.Items(_currentTrackIndex) = Space(3) + TextBoxBeginTime.Text + StringDecoder.GetString(313379635) + TextBoxEndTime.Text
+
+                        End If
+
+                    End If
+                End If
+
+
+            End If
+        End If
+    End Sub
+
+    Private Sub OnRetractEndClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        RetractEnd()
+    End Sub
+
+    Private Sub OnRetractEndKeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+        RetractEnd()
+    End Sub
+    ''' <summary>
+    ''' Steps the end time back by a tenth of a second. The first press on a label-filled box
+    ''' captures the player position instead.
+    ''' </summary>
+    Private Sub RetractEnd()
+
+        If GetMediaPlayer.playState = wmppsPaused Or GetMediaPlayer.playState = wmppsPlaying Or GetMediaPlayer.playState = wmppsStopped Then
+            If Not IsNumeric(TextBoxEndTime.Text.Substring(0, 1)) Then
+                GlobalState.DelaySeconds = GetMediaPlayer.Ctlcontrols.currentPosition
+                TextBoxEndTime.Text = FormatTime(GlobalState.DelaySeconds)
+                Exit Sub
+            End If
+            ' With a begin time set, the end time only moves back while it is still above the
+            ' begin time.
+            If IsNumeric(TextBoxBeginTime.Text.Substring(0, 1)) Then
+                If GlobalState.DelaySeconds > GlobalState.TimeoutSeconds Then
+
+                    GlobalState.DelaySeconds -= 0.1
+                    TextBoxEndTime.Text = FormatTime(GlobalState.DelaySeconds)
+
+                End If
+            Else
+                ' Without a begin time, the end time only moves back while it is above 0.1, which
+                ' keeps it above zero.
+                If GlobalState.DelaySeconds > 0.1 Then
+
+                    GlobalState.DelaySeconds -= 0.1
+                    TextBoxEndTime.Text = FormatTime(GlobalState.DelaySeconds)
+
+                End If
+            End If
+
+            ' The row-rewrite rules are the same as in RetractStart.
+            If IsNumeric(TextBoxBeginTime.Text.Substring(0, 1)) And IsNumeric(TextBoxEndTime.Text.Substring(0, 1)) And LabelSourceText.Text = StringDecoder.GetString(313387335) + CodeTable.Labels(CodeTable.Code11) AndAlso _currentTrackIndex > -1 Then
+                ListBoxTracks.SelectedIndex = _currentTrackIndex
+                _activationKey = ListBoxTracks.Text
+                Dim all As Boolean
+                If _activationKey.Substring(0, 3) = Space(1) + StringDecoder.GetString(313387388) + Space(1) Then
+                    all = True
+                Else
+                    all = False
+                End If
+                If _activationKey.Length > 24 Then
+                    _activationKey = _activationKey.Substring(24)
+                    If all = True Then
+                        If _isActivated = True Then
+
+                            ListBoxTracks.Items(_currentTrackIndex) = Space(1) + StringDecoder.GetString(313387388) + Space(1) + TextBoxBeginTime.Text + StringDecoder.GetString(313379635) + TextBoxEndTime.Text + _activationKey
+
+                        End If
+                    Else
+                        If _isActivated = True Then
+                            ListBoxTracks.Items(_currentTrackIndex) = Space(3) + TextBoxBeginTime.Text + StringDecoder.GetString(313379635) + TextBoxEndTime.Text + _activationKey
+
+                        End If
+
+                    End If
+                Else
+                    If all = True Then
+                        If _isActivated = True Then
+                            ListBoxTracks.Items(_currentTrackIndex) = Space(1) + StringDecoder.GetString(313387388) + Space(1) + TextBoxBeginTime.Text + StringDecoder.GetString(313379635) + TextBoxEndTime.Text
+
+                        End If
+                    Else
+                        If _isActivated = True Then
+                            ListBoxTracks.Items(_currentTrackIndex) = Space(3) + TextBoxBeginTime.Text + StringDecoder.GetString(313379635) + TextBoxEndTime.Text
+
+                        End If
+
+                    End If
+                End If
+
+            End If
+        End If
+    End Sub
+
+    Private Sub OnAdvanceEndClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        AdvanceEnd()
+    End Sub
+
+    Private Sub OnAdvanceEndKeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+        AdvanceEnd()
+    End Sub
+    ''' <summary>
+    ''' Steps the end time forward by a tenth of a second, or captures the player position on the
+    ''' first press.
+    ''' </summary>
+    Private Sub AdvanceEnd()
+
+        If GetMediaPlayer.playState = wmppsPaused Or GetMediaPlayer.playState = wmppsPlaying Or GetMediaPlayer.playState = wmppsStopped Then
+            If Not IsNumeric(TextBoxEndTime.Text.Substring(0, 1)) Then
+                GlobalState.DelaySeconds = GetMediaPlayer.Ctlcontrols.currentPosition
+                TextBoxEndTime.Text = FormatTime(GlobalState.DelaySeconds)
+                Exit Sub
+            End If
+            ' The check is made before adding, so the end time never passes the media duration.
+            If GlobalState.DelaySeconds + 0.1 <= GetMediaPlayer.currentMedia.duration Then
+                GlobalState.DelaySeconds += 0.1
+                TextBoxEndTime.Text = FormatTime(GlobalState.DelaySeconds)
+            End If
+
+            ' The row-rewrite rules are the same as in RetractStart.
+            If IsNumeric(TextBoxBeginTime.Text.Substring(0, 1)) And IsNumeric(TextBoxEndTime.Text.Substring(0, 1)) And LabelSourceText.Text = StringDecoder.GetString(313387335) + CodeTable.Labels(CodeTable.Code11) AndAlso _currentTrackIndex > -1 Then
+                ListBoxTracks.SelectedIndex = _currentTrackIndex
+                _activationKey = ListBoxTracks.Text
+                Dim all As Boolean
+                If _activationKey.Substring(0, 3) = Space(1) + StringDecoder.GetString(313387388) + Space(1) Then
+                    all = True
+                Else
+                    all = False
+                End If
+                If _activationKey.Length > 24 Then
+                    _activationKey = _activationKey.Substring(24)
+                    If all = True Then
+                        If _isActivated = True Then
+
+                            ListBoxTracks.Items(_currentTrackIndex) = Space(1) + StringDecoder.GetString(313387388) + Space(1) + TextBoxBeginTime.Text + StringDecoder.GetString(313379635) + TextBoxEndTime.Text + _activationKey
+
+                        End If
+                    Else
+                        If _isActivated = True Then
+                            ListBoxTracks.Items(_currentTrackIndex) = Space(3) + TextBoxBeginTime.Text + StringDecoder.GetString(313379635) + TextBoxEndTime.Text + _activationKey
+
+                        End If
+
+                    End If
+                Else
+                    If all = True Then
+                        If _isActivated = True Then
+                            ListBoxTracks.Items(_currentTrackIndex) = Space(1) + StringDecoder.GetString(313387388) + Space(1) + TextBoxBeginTime.Text + StringDecoder.GetString(313379635) + TextBoxEndTime.Text
+
+                        End If
+                    Else
+                        If _isActivated = True Then
+                            ListBoxTracks.Items(_currentTrackIndex) = Space(3) + TextBoxBeginTime.Text + StringDecoder.GetString(313379635) + TextBoxEndTime.Text
+
+                        End If
+
+                    End If
+                End If
+
+            End If
+        End If
+    End Sub
+
+    Private Sub InitializePaths()
+        ' Any line that fails is skipped and the rest still run. For example, an empty StartupPath
+        ' makes the Substring at the trim check throw, and that error is swallowed.
+        On Error Resume Next
+        GlobalState.Connection.ProductName = GlobalState.Banner
+        If GlobalState.ToolTipText <> StringDecoder.GetString(313380688) Then
+
+            GlobalState.Theme = GlobalState.Footer
+        Else
+
+            GlobalState.Theme = GlobalState.Tagline
+        End If
+
+        GlobalState.Connection.FullTitle = GlobalState.Connection.ProductName + StringDecoder.GetString(313387238) + VersionInfo.BuildText
+
+
+        GlobalState.Connection.AppPath = System.Windows.Forms.Application.StartupPath
+
+        ' A trailing separator character is trimmed so the suffix added for DataPath is not
+        ' doubled.
+        If GlobalState.Connection.AppPath.Substring(GlobalState.Connection.AppPath.Length - 1, 1) = StringDecoder.GetString(313387037) Then
+
+            GlobalState.Connection.AppPath = GlobalState.Connection.AppPath.Substring(0, GlobalState.Connection.AppPath.Length - 1)
+        End If
+        GlobalState.Connection.DataPath = GlobalState.Connection.AppPath + StringDecoder.GetString(313387029)
+
+    End Sub
+    Private Sub OnOptionsClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Form5.ShowDialog()
+    End Sub
+    Private Sub OnOpenFirstLinkClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        System.Diagnostics.Process.Start(GlobalState.ArchivePath)
+    End Sub
+
+    Private Sub OnOpenSecondLinkClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        System.Diagnostics.Process.Start(GlobalState.HelpPath)
+    End Sub
+    Private Sub OnAboutClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Form12.ShowDialog()
+    End Sub
+
+    Private Sub OnOpenThirdLinkClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        System.Diagnostics.Process.Start(GlobalState.DocumentPath)
+    End Sub
+    Private Sub OnBuyNowClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        buynow()
+    End Sub
+
+
+    Private Sub OnRegisterClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        ' This is the only difference from OnActivateClick: both open Form8, so the flag must be
+        ' set before Show.
+        GlobalState.IsEnabled = False
+        ' Show is non-modal, so this handler returns while Form8 stays open.
+        Form8.Show()
+
+    End Sub
+    Private Sub OnHelpClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+
+        Form10.Show()
+    End Sub
+    Private Sub OnActivateClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+
+        GlobalState.IsEnabled = True
+        Form8.Show()
+    End Sub
+    Private Sub OnOpenFourthLinkClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        System.Diagnostics.Process.Start(GlobalState.IconPath)
+    End Sub
+    ''' <summary>
+    ''' Runs whenever interface texts are applied. It resets both time boxes to label text, so the
+    ''' next nudge captures the player position again.
+    ''' </summary>
+    Private Sub ApplyLabelTexts()
+        ToolStripMenuItemFile.Text = CodeTable.Labels(CodeTable.Code34)
+        GetFirstSeparator.Text = CodeTable.Labels(CodeTable.Code49)
+        GetSecondSeparator.Text = CodeTable.Labels(CodeTable.Code29)
+        ToolStripMenuItemTools.Text = CodeTable.Labels(CodeTable.Code40)
+        GetOpenMenuItem.Text = CodeTable.Labels(CodeTable.Code32) + StringDecoder.GetString(313378002)
+        GetExitMenuItem.Text = CodeTable.Labels(CodeTable.Code55) + StringDecoder.GetString(313378002)
+        GetSaveMenuItem.Text = CodeTable.Labels(CodeTable.Code48)
+        GetThirdSeparator.Text = CodeTable.Labels(CodeTable.Code37)
+        GetFourthSeparator.Text = CodeTable.Labels(CodeTable.Code38)
+        ToolStripMenuItemView.Text = CodeTable.Labels(CodeTable.Code35)
+        GetLanguageMenuItem.Text = CodeTable.Labels(CodeTable.Code12)
+        ToolStripMenuItemOptions.Text = CodeTable.Labels(CodeTable.Code80)
+        GetMessageLabel.Text = CodeTable.Labels(CodeTable.Code68)
+        ToolStripMenuItemSupport.Text = CodeTable.Labels(CodeTable.Code26)
+        GetSupportLink.Text = CodeTable.Labels(CodeTable.Code26)
+        ToolTip1.SetToolTip(GetSupportLink, CodeTable.Labels(CodeTable.Code20))
+        GetRegisterMenuItem.Text = CodeTable.Labels(CodeTable.Code9)
+        GetActivateMenuItem.Text = CodeTable.Labels(CodeTable.Code51)
+        GetDeactivateMenuItem.Text = CodeTable.Labels(CodeTable.Code10)
+        GetExportMenuItem.Text = CodeTable.Labels(CodeTable.Code36)
+        GetWebsiteMenuItem.Text = GlobalState.Edition
+        CheckBoxLoop.Text = StringDecoder.GetString(313387013) + CodeTable.Labels(CodeTable.Code61)
+        ToolTip1.SetToolTip(CheckBoxLoop, CodeTable.Labels(CodeTable.Code18))
+        CheckBoxRepeat.Text = StringDecoder.GetString(313387058) + CodeTable.Labels(CodeTable.Code28)
+        ToolTip1.SetToolTip(CheckBoxRepeat, CodeTable.Labels(CodeTable.Code19))
+        LabelSourceText.Text = StringDecoder.GetString(313387335) + CodeTable.Labels(CodeTable.Code52)
+        ToolTip1.SetToolTip(PictureBoxPlayer, CodeTable.Labels(CodeTable.Code53) + StringDecoder.GetString(313378671) + CodeTable.Labels(CodeTable.Code2))
+        CheckBoxTwoLines.Text = StringDecoder.GetString(313378570) + CodeTable.Labels(CodeTable.Code3)
+        ToolTip1.SetToolTip(CheckBoxTwoLines, CodeTable.Labels(CodeTable.Code5))
+        CheckBoxTip.Text = StringDecoder.GetString(313378601) + CodeTable.Labels(CodeTable.Code16)
+        ToolTip1.SetToolTip(CheckBoxTip, CodeTable.Labels(CodeTable.Code16))
+        ToolTip1.SetToolTip(ListBoxTracks, CodeTable.Labels(CodeTable.Code24))
+        ToolTip1.SetToolTip(ListBoxHistory, CodeTable.Labels(CodeTable.Code44))
+        ToolTip1.SetToolTip(PictureBoxForward, CodeTable.Labels(CodeTable.Code45))
+        ToolTip1.SetToolTip(PictureBoxSide, CodeTable.Labels(CodeTable.Code42))
+        ToolTip1.SetToolTip(PictureBoxBack, CodeTable.Labels(CodeTable.Code43))
+        TextBoxBeginTime.Text = CodeTable.Labels(CodeTable.Code59)
+        TextBoxEndTime.Text = CodeTable.Labels(CodeTable.Code27)
+        ButtonAdd.Text = CodeTable.Labels(CodeTable.Code7)
+        GetPlayButton.Text = CodeTable.Labels(CodeTable.Code52)
+        GetHeaderLabel.Text = CodeTable.Labels(CodeTable.Code15)
+        LabelHint.Text = CodeTable.Labels(CodeTable.Code4)
+        GetLogMenuItem.Text = CodeTable.Labels(CodeTable.Code62)
+        LabelInfo.Text = CodeTable.Labels(CodeTable.Code25)
+        GetVersionLabel.Text = CodeTable.Labels(CodeTable.Code40)
+        GetNoticeLabel.Text = CodeTable.Labels(CodeTable.Code31)
+        CheckBoxAutoPlay.Text = StringDecoder.GetString(313387055) + CodeTable.Labels(CodeTable.Code39)
+        ToolTip1.SetToolTip(CheckBoxAutoPlay, CodeTable.Labels(CodeTable.Code41))
+        CheckBoxAutoNext.Text = StringDecoder.GetString(313387058) + CodeTable.Labels(CodeTable.Code30)
+        ToolTip1.SetToolTip(CheckBoxAutoNext, CodeTable.Labels(CodeTable.Code31))
+        GetStatusLabel.Text = CodeTable.Labels(CodeTable.Code63)
+        ToolTip1.SetToolTip(TrackBarPosition, CodeTable.Labels(CodeTable.Code14))
+        LabelSpeed.Text = CodeTable.Labels(CodeTable.Code58)
+        ToolTip1.SetToolTip(TrackBarSpeed, CodeTable.Labels(CodeTable.Code13))
+        ToolStripButtonPrevious.ToolTipText = CodeTable.Labels(CodeTable.Code50)
+        ToolStripButtonNext.ToolTipText = CodeTable.Labels(CodeTable.Code60)
+        ToolTip1.SetToolTip(TrackBarSpeed, CodeTable.Labels(CodeTable.Code13))
+        CheckBoxShuffle.Text = StringDecoder.GetString(313387044) + CodeTable.Labels(CodeTable.Code47)
+        ToolTip1.SetToolTip(CheckBoxShuffle, CodeTable.Labels(CodeTable.Code48))
+        CheckBoxMute.Text = StringDecoder.GetString(313387089) + CodeTable.Labels(CodeTable.Code54)
+        ToolTip1.SetToolTip(CheckBoxMute, CodeTable.Labels(CodeTable.Code56))
+        ToolTip1.SetToolTip(GetTitleLabel, CodeTable.Labels(CodeTable.Code57))
+        ' The notes box gets the default text only if it is empty or still equal to the last
+        ' default. This lets a language switch replace the old default without overwriting notes
+        ' the user typed.
+        If TextBoxNotes.Text.Length = 0 Then
+            TextBoxNotes.Text = CodeTable.Labels(CodeTable.Code64) + StringDecoder.GetString(313387086) + CodeTable.Labels(CodeTable.Code65)
+            _lastDefaultText = TextBoxNotes.Text.Trim()
+        End If
+        If TextBoxNotes.Text.Trim() = _lastDefaultText Then
+            TextBoxNotes.Text = CodeTable.Labels(CodeTable.Code64) + StringDecoder.GetString(313387086) + CodeTable.Labels(CodeTable.Code65)
+            _lastDefaultText = TextBoxNotes.Text.Trim()
+        End If
+    End Sub
+    ''' <summary>
+    ''' Turns seconds into hours, minutes, seconds and tenths. Example: 3725.4 gives hours 1,
+    ''' remainder 125.4, minutes 2, seconds 5.4, tenths 4.
+    ''' </summary>
+    Private Function FormatTime(ByVal strTime As Decimal) As String
+        _fileSizeBytes = Convert.ToInt64(Int(strTime / 3600))
+        _dictationPath = CStr(_fileSizeBytes)
+        _dictationPath = StringDecoder.GetString(313377947) + _dictationPath
+        ' Only the last two characters are kept, so the field is always two wide. At 100 hours or
+        ' more the leading digits are lost: 100 shows as 00.
+        _dictationPath = _dictationPath.Substring(_dictationPath.Length - 2, 2)
+
+
+        strTime = strTime - _fileSizeBytes * 3600
+
+        _elapsedTicks = Convert.ToInt64(Int(strTime / 60))
+        _materialName = CStr(_elapsedTicks)
+        _materialName = StringDecoder.GetString(313377947) + _materialName
+        _materialName = _materialName.Substring(_materialName.Length - 2, 2)
+
+        ' Seconds are taken with Mod on the Decimal, so any fraction survives into the text split
+        ' below.
+        _seconds = strTime Mod 60
+        _downloadUrl = CStr(_seconds)
+        Dim dotIndex As Integer = _downloadUrl.IndexOf(StringDecoder.GetString(313378671))
+        If (dotIndex > -1) Then
+            ' The split uses a literal period.
+            _bookmarkLabels = _downloadUrl.Split(".")
+        Else
+            _bookmarkLabels(0) = _downloadUrl
+            _bookmarkLabels(1) = StringDecoder.GetString(313377947)
+        End If
+        _bookmarkLabels(0) = StringDecoder.GetString(313377947) + _bookmarkLabels(0)
+        _bookmarkLabels(0) = _bookmarkLabels(0).Substring(_bookmarkLabels(0).Length - 2, 2)
+        ' The appended text guarantees at least one character. Only the first fractional digit is
+        ' kept, truncated rather than rounded: 5.47 gives 4.
+        _bookmarkLabels(1) = _bookmarkLabels(1) + StringDecoder.GetString(313378010)
+        _bookmarkLabels(1) = _bookmarkLabels(1).Substring(0, 1)
+        FormatTime = _dictationPath + StringDecoder.GetString(313380482) + _materialName + StringDecoder.GetString(313380482) + _bookmarkLabels(0) + StringDecoder.GetString(313378671) + _bookmarkLabels(1)
+    End Function
+    ''' <summary>
+    ''' Expects the fixed layout that FormatTime produces: hours at positions 0-1, minutes at 3-4,
+    ''' seconds from 6 onward. The separator characters are not checked. Example: 01:02:05.4 gives
+    ''' 3600 + 120 + 5.4 = 3725.4.
+    ''' </summary>
+    Private Function ParseTime(ByVal strTime As String) As Decimal
+
+        Dim hourSeconds As Integer
+        Dim hoursText As String
+        hoursText = strTime.Substring(0, 2)
+
+        ' CInt throws InvalidCastException if these characters are not numeric.
+        hourSeconds = CInt(hoursText) * 3600
+
+        Dim minuteSeconds As Integer
+        Dim minutesText As String
+        minutesText = strTime.Substring(3, 2)
+
+        minuteSeconds = CInt(minutesText) * 60
+
+        Dim secondsValue As Decimal
+        Dim secondsText As String
+        secondsText = strTime.Substring(6)
+
+        secondsValue = CDec(secondsText)
+
+        ParseTime = hourSeconds + minuteSeconds + secondsValue
+    End Function
+    ''' <summary>
+    ''' A row is added only when both boxes hold times. New rows always get the three-space prefix
+    ''' and no tail. Duplicate rows are not checked.
+    ''' </summary>
+    Private Sub OnAddEntryClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        If Not IsNumeric(TextBoxBeginTime.Text.Substring(0, 1)) Or Not IsNumeric(TextBoxEndTime.Text.Substring(0, 1)) Then
+            Exit Sub
+        End If
+
+        ListBoxTracks.Items.Add(Space(3) + TextBoxBeginTime.Text + StringDecoder.GetString(313379635) + TextBoxEndTime.Text)
+
+    End Sub
+
+    Private Sub OnListBoxClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        ' Passes the list itself as the sender, with empty event data.
+        PlaySelectedTrack(ListBoxTracks, New System.EventArgs())
+    End Sub
+End Class
