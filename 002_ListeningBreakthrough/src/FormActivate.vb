@@ -197,11 +197,11 @@ ErrorHandle:
 
         If GetCurrentDate_Str() < ActivatedDate_Date Or GetCurrentDate_Str() > ExpiredDate_Date Then
             'If user changes the system date, the activation is removed
-            Ret = MyInstances.Current.Functions.DeleteActivateDataFile_Boolean()
+            Ret = My.Forms.FormDeactivate.DeleteActivateDataFile_Boolean()
             Exit Function
         End If
 
-        MyInstances.Current.MainForm.TextBoxExpireDate.Text = CStr(ExpiredDate_Date)
+        My.Forms.FormMain.labelExpiredDate.Text = CStr(ExpiredDate_Date)
         GetLicensex64 = StringDecoder.GetString(313379811)
 
         Exit Function
@@ -294,11 +294,11 @@ ErrorHandle:
 
         If GetCurrentDate_Str() < ActivatedDate_Date Or GetCurrentDate_Str() > ExpiredDate_Date Then
             'If user changes the system date, the activation is removed
-            Ret = MyInstances.Current.Functions.DeleteActivateDataFile_Boolean()
+            Ret = My.Forms.FormDeactivate.DeleteActivateDataFile_Boolean()
             Exit Function
         End If
 
-        MyInstances.Current.MainForm.TextBoxExpireDate.Text = CStr(ExpiredDate_Date)
+        My.Forms.FormMain.labelExpiredDate.Text = CStr(ExpiredDate_Date)
         GetLicensex86 = StringDecoder.GetString(313379811)
 
         Exit Function
@@ -367,7 +367,7 @@ ErrorHandle:
             CStr(Now.Hour) & CStr(Now.Day)) + CDbl(CStr(Now.Month)) + CDbl(CStr(Now.Year)))
         GlobalState.Domain = GlobalState.Domain.Replace(StringDecoder.GetString(313380643), String.Empty)
 
-        GlobalState.Password = MyInstances.Current.MainForm.GetGMT_Date_Str()
+        GlobalState.Password = My.Forms.FormMain.GetGMT_Date_Str()
         If GlobalState.IsEnabled = False Then
             ExpiredDate_Date = GetExpiredDate_Date(TextBoxLicenseKey.Text.Trim, _
                 ActivatedDate_Date)
@@ -510,8 +510,8 @@ ErrorHandle:
             Expired_Date = DateAdd(DateInterval.Month, Expired_Month_Double, Activate_Date)
 
             'Add the days still remaining on the current expire date
-            If MyInstances.Current.MainForm.TextBoxExpireDate.Text <> String.Empty Then
-                CurrentExpireDate = CDate(MyInstances.Current.MainForm.TextBoxExpireDate.Text)
+            If My.Forms.FormMain.labelExpiredDate.Text <> String.Empty Then
+                CurrentExpireDate = CDate(My.Forms.FormMain.labelExpiredDate.Text)
                 RemainDays = DateDiff(DateInterval.Day, Now, CurrentExpireDate)
                 If RemainDays >= 0 Then
                     Expired_Date = DateAdd(DateInterval.Day, RemainDays + 1, Expired_Date)
@@ -555,16 +555,16 @@ ErrorHandle:
         ButtonActivate.Enabled = False
         ButtonClose.Enabled = True
         TextBoxLicenseKey.ReadOnly = True
-        MyInstances.Current.MainForm.ButtonRegister.Enabled = False
-        MyInstances.Current.MainForm.MenuItemRegister.Enabled = False
+        My.Forms.FormMain.menuHelpActivate.Enabled = False
+        My.Forms.FormMain.menuHelpFreeActivate.Enabled = False
         If GlobalState.ServerAddress.Substring(0, 18) = StringDecoder.GetString(313379780) Then
-            MyInstances.Current.MainForm.ButtonLatestUpdates.Enabled = False
-            MyInstances.Current.MainForm.TextBoxExpireDate.Text = CStr(ExpiredDate_Date)
+            My.Forms.FormMain.menuHelpDeactivate.Enabled = False
+            My.Forms.FormMain.labelExpiredDate.Text = CStr(ExpiredDate_Date)
         Else
-            MyInstances.Current.MainForm.ButtonLatestUpdates.Enabled = True
-            MyInstances.Current.MainForm.TextBoxExpireDate.Text = CStr(CDate(ExpiredDate_DateFormt_String))
+            My.Forms.FormMain.menuHelpDeactivate.Enabled = True
+            My.Forms.FormMain.labelExpiredDate.Text = CStr(CDate(ExpiredDate_DateFormt_String))
         End If
-        MyInstances.Current.MainForm.Text = GlobalState.Banner
+        My.Forms.FormMain.Text = GlobalState.Banner
         GlobalState.ToolTipText = StringDecoder.GetString(313380688)
         LabelWaiting.Text = CodeTable.Labels(CodeTable.Code104)
         LabelCurrentDir.Text = GlobalState.ApiSecret
@@ -581,7 +581,7 @@ ErrorHandle:
                 StringDecoder.GetString(313379340) & _
                 GlobalState.ConfigFile & _
                 StringDecoder.GetString(313377837) & _
-                MyInstances.Current.MainForm.TextBoxExpireDate.Text & _
+                My.Forms.FormMain.labelExpiredDate.Text & _
                 StringDecoder.GetString(313377863) & _
                 GlobalState.ApiKey
         Else
@@ -593,7 +593,7 @@ ErrorHandle:
                 StringDecoder.GetString(313379340) & _
                 GlobalState.ConfigFile & _
                 StringDecoder.GetString(313377837) & _
-                MyInstances.Current.MainForm.TextBoxExpireDate.Text & _
+                My.Forms.FormMain.labelExpiredDate.Text & _
                 StringDecoder.GetString(313377863) & _
                 GlobalState.ApiKey
         End If
@@ -1079,7 +1079,7 @@ ErrorHandle1:
     Private Sub ButtonBuyNow_Click(ByVal sender As Object, _
         ByVal e As System.EventArgs) Handles ButtonBuyNow.Click
 
-        MyInstances.Current.MainForm.buynow()
+        My.Forms.FormMain.buynow()
 
     End Sub
 

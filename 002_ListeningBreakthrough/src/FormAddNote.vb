@@ -45,7 +45,7 @@ Public Class FormAddNote
         NoteText = Trim$(NoteTextBox.Text)
         ' Example: a 24-character bookmark and note "verb" give a 30-character entry; an empty
         ' note leaves the bookmark and two spaces.
-        TabListeningBreakthrough.ListboxBookmarks.Items(GlobalState.RetryCount) = _
+        FormMain.listBoxBookmarks.Items(GlobalState.RetryCount) = _
          LabelText & Space(2) & NoteText
         Exit Function
 ErrorHandler:

@@ -83,11 +83,11 @@ Partial Public Class FormDeactivate
         ' This is the same path choice as in DeleteActivateDataFile_Boolean. Keep the two in step,
         ' or the check and the delete will look at different locations.
         If LCase(GlobalState.ConfigFile) = "ldat" Or LCase(GlobalState.ConfigFile) = "key" Then
-            FormLicense.SetActivatedLicenseKeyPath()
+            FormActivate.SetActivatedLicenseKeyPath()
         Else
-            FormLicense.SetActivatedUDiskPath()
+            FormActivate.SetActivatedUDiskPath()
         End If
-        CheckLicenseKey_bool = FormLicense.GetLicense(GlobalState.ApiKey)
+        CheckLicenseKey_bool = FormActivate.GetLicense(GlobalState.ApiKey)
 
         If Not (CheckLicenseKey_bool = StringDecoder.GetString(313379811)) Then
             FormDeactivate_Retry()
@@ -101,7 +101,7 @@ Partial Public Class FormDeactivate
         ' so different times can give the same value.
         GlobalState.Domain = CStr(CDbl(Now.Millisecond & Now.Second & Now.Minute & Now.Hour & Now.Day) + CDbl(CStr(Now.Month)) + CDbl(CStr(Now.Year)))
         GlobalState.Domain = GlobalState.Domain.Replace(Chr(47), String.Empty)
-        GlobalState.Password = Form1.GetGMT_Date_Str()
+        GlobalState.Password = FormMain.GetGMT_Date_Str()
 
         StrDeactivate = GlobalState.SoundPath & "Page.aspx?p=8bXC0bXJ6IW13s95&dtku=_&s=" & VersionInfo.BuildText & "&exip=_&pid=" & GlobalState.Blank & "&n=" & Me.LicenseKeyTextBox.Text.Trim.Substring(0, 28) & "&d=" & GlobalState.UserName & "&i=" & GlobalState.Password & StringDecoder.GetString(313378280) & GlobalState.Domain
 
@@ -120,9 +120,9 @@ Partial Public Class FormDeactivate
         On Error GoTo DeteleActivateDataFile_Boolean_Label_Var
 
         If LCase(GlobalState.ConfigFile) = "ldat" Or LCase(GlobalState.ConfigFile) = "key" Then
-            FormLicense.SetActivatedLicenseKeyPath()
+            FormActivate.SetActivatedLicenseKeyPath()
         Else
-            FormLicense.SetActivatedUDiskPath()
+            FormActivate.SetActivatedUDiskPath()
         End If
 
         If IO.File.Exists(GlobalState.ApiKey) Then
@@ -176,17 +176,17 @@ DeteleActivateDataFile_Boolean_Label_Var:
         Me.ButtonClose.Enabled = True
         Me.LabelWaiting.Text = CodeTable.Labels(CodeTable.Code104)
 
-        Form1.ButtonActivate.Enabled = True
-        Form1.ButtonDeleteLicense.Enabled = False
+        FormMain.menuHelpActivate.Enabled = True
+        FormMain.menuHelpDeactivate.Enabled = False
 
-        Form1.ButtonTrialExam.Enabled = True
-        Form1.Text = GlobalState.Caption
+        FormMain.menuHelpFreeActivate.Enabled = True
+        FormMain.Text = GlobalState.Caption
 
         Dim MyLicenseKey As String
-        ' The key shown on Form1 is read before it is cleared, because it is sent in the launched
-        ' address below.
-        MyLicenseKey = Form1.LabelLicenseKeyContent.Text
-        Form1.LabelLicenseKeyContent.Text = String.Empty
+        ' The expiry date shown on FormMain is read before it is cleared, because it is sent in
+        ' the launched address below.
+        MyLicenseKey = FormMain.labelExpiredDate.Text
+        FormMain.labelExpiredDate.Text = String.Empty
 
         Me.ProgressTimer.Enabled = False
 

@@ -5,7 +5,7 @@ Public Class FormDownloadDictationMaterial
         ' The time parts are joined as digits without zero-padding before month and year are
         ' added, so two different times can give the same number.
         GlobalState.Domain = CStr(CDbl(Now.Millisecond & Now.Second & Now.Minute & Now.Hour & Now.Day) + CDbl(CStr(Now.Month)) + CDbl(CStr(Now.Year)))
-        GlobalState.Password = My.WebServices.ClassWebServiceLogin.GetGMT_Date_Str()
+        GlobalState.Password = FormMain.GetGMT_Date_Str()
         Dim Param As String
         If GlobalState.ToolTipText = ClassStudyTimeCommand.StateDictation Then
             '听写学习的时候用另外的页面
@@ -22,6 +22,8 @@ Public Class FormDownloadDictationMaterial
         SetLanguage()
         BuildURL()
     End Sub
+
+    Private str_Save As String
 
     Private Sub SetLanguage()
         Me.Text = CodeTable.Labels(CInt(CodeTable.Code26))

@@ -69,7 +69,7 @@ GetFNSD_Err:
 
         ' InstallFolder must hold the upper-case system drive letter before
         ' GetFirstNoneSysDriver runs, because that function skips the drive with this letter.
-        GlobalState.InstallFolder = UCase(Environment.SystemDirectory.Substring(0, 1))
+        GlobalState.InstallFolder = UCase(Environ("windir").Substring(0, 1))
         GlobalState.InstallFolder = UCase(GlobalState.InstallFolder)
         GlobalState.UpdateUrl = GetFirstNoneSysDriver()
         GlobalState.DownloadUrl = GlobalState.UpdateUrl + StringDecoder.GetString(313382502)
@@ -93,7 +93,7 @@ GetFNSD_Err:
         ' is checked and which prefix UserName gets.
         GlobalState.ConfigFile = DWin32.GetDiskType(GlobalState.TempFolder)
 
-        My.Forms.FormActivation.SetActivatedDatFilePaths()
+        My.Forms.FormActivate.SetActivatedDatFilePaths()
 
         _isAdsVisible = False
         _isLoaded = True
@@ -141,12 +141,12 @@ GetFNSD_Err:
             Or LCase(GlobalState.ConfigFile) = StringDecoder.GetString(313379623) Then
             GlobalState.UserName = StringDecoder.GetString(313381055) + GlobalState.UserName
 
-            My.Forms.FormActivation.SetActivatedLicenseKeyPath()
+            My.Forms.FormActivate.SetActivatedLicenseKeyPath()
             ' A missing license file and a failed check both leave this at 0, so either case
             ' falls through to the free license check.
             Dim activated As UShort = 0
             If File.Exists(GlobalState.ProxyHost) Then
-                Dim licenseResult As String = My.Forms.FormActivation.GetLicense(GlobalState.ProxyHost)
+                Dim licenseResult As String = My.Forms.FormActivate.GetLicense(GlobalState.ProxyHost)
                 If licenseResult = StringDecoder.GetString(313379811) Then
                     GlobalState.ToolTipText = StringDecoder.GetString(313380688)
                     Text = GlobalState.Banner
@@ -159,8 +159,8 @@ GetFNSD_Err:
             End If
             If activated = 0 Then
                 '读取D盘文件激活失败，应该是不存在
-                My.Forms.FormActivation.SetActivatedFreePath()
-                Dim freeResult As String = My.Forms.FormActivation.GetLicense(GlobalState.ProxyUser)
+                My.Forms.FormActivate.SetActivatedFreePath()
+                Dim freeResult As String = My.Forms.FormActivate.GetLicense(GlobalState.ProxyUser)
                 If freeResult = StringDecoder.GetString(313379811) Then
                     GlobalState.ToolTipText = StringDecoder.GetString(313380688)
                     Text = GlobalState.Banner
@@ -173,9 +173,9 @@ GetFNSD_Err:
         Else
             GlobalState.UserName = StringDecoder.GetString(313381081) + GlobalState.UserName
 
-            My.Forms.FormActivation.SetActivatedUDiskPath()
+            My.Forms.FormActivate.SetActivatedUDiskPath()
 
-            Dim uDiskResult As String = My.Forms.FormActivation.GetLicense(GlobalState.ProxyPassword)
+            Dim uDiskResult As String = My.Forms.FormActivate.GetLicense(GlobalState.ProxyPassword)
             If uDiskResult = StringDecoder.GetString(313379811) Then
                 GlobalState.ToolTipText = StringDecoder.GetString(313380688)
                 Text = GlobalState.Banner
@@ -225,7 +225,7 @@ GetFNSD_Err:
 
         ' Math.Abs makes this apply from 3 days before expiry to 3 days after it. In that
         ' window Activate is enabled even if the branch above disabled it.
-        If Math.Abs(DateDiff(StringDecoder.GetString(313381061), Now(), My.Forms.FormActivation.ExpiredDate_Date)) <= 3 Then
+        If Math.Abs(DateDiff(StringDecoder.GetString(313381061), Now(), My.Forms.FormActivate.ExpiredDate_Date)) <= 3 Then
             '激活码：还** 剩余的天数有效（3天)
             menuHelpActivate.Enabled = True
         End If

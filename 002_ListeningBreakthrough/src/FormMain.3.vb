@@ -2,8 +2,6 @@ Imports System.IO
 Partial Public Class FormMain
     Inherits Form
 
-    '获取该文件的完整路径和文件名
-    Private Declare Function GetModuleFileNameExA2 Lib "psapi" Alias "GetModuleFileNameExA" (ByVal hProcess As Integer, ByVal hModule As Integer, ByVal ModuleName As String, ByVal nSize As Integer) As Integer
 
     Private Sub InitializeResourcePaths()
         ' Only Minor values 1 and 86 set these fields. For any other value they keep their
@@ -61,148 +59,148 @@ Partial Public Class FormMain
     End Sub
     '下拉列表
     Private Sub PopulateItemList()
-        SelectedTimeCombo.Items.Add(StringDecoder.GetString(313387272))
-        SelectedTimeCombo.Items.Add(StringDecoder.GetString(313387271))
-        SelectedTimeCombo.Items.Add(StringDecoder.GetString(313387327))
-        SelectedTimeCombo.Items.Add(StringDecoder.GetString(313387319))
-        SelectedTimeCombo.Items.Add(StringDecoder.GetString(313387311))
-        SelectedTimeCombo.Items.Add(StringDecoder.GetString(313387303))
-        SelectedTimeCombo.Items.Add(StringDecoder.GetString(313387359))
-        SelectedTimeCombo.Items.Add(StringDecoder.GetString(313387351))
-        SelectedTimeCombo.Items.Add(StringDecoder.GetString(313387343))
+        comboBoxRepeatTimes.Items.Add(StringDecoder.GetString(313387272))
+        comboBoxRepeatTimes.Items.Add(StringDecoder.GetString(313387271))
+        comboBoxRepeatTimes.Items.Add(StringDecoder.GetString(313387327))
+        comboBoxRepeatTimes.Items.Add(StringDecoder.GetString(313387319))
+        comboBoxRepeatTimes.Items.Add(StringDecoder.GetString(313387311))
+        comboBoxRepeatTimes.Items.Add(StringDecoder.GetString(313387303))
+        comboBoxRepeatTimes.Items.Add(StringDecoder.GetString(313387359))
+        comboBoxRepeatTimes.Items.Add(StringDecoder.GetString(313387351))
+        comboBoxRepeatTimes.Items.Add(StringDecoder.GetString(313387343))
         ' OnPlaybackTick reads this text with CInt, so every entry must be whole-number text. The
         ' last entry is also the default.
-        SelectedTimeCombo.Items.Add(StringDecoder.GetString(313378010))
-        SelectedTimeCombo.Text = StringDecoder.GetString(313378010)
+        comboBoxRepeatTimes.Items.Add(StringDecoder.GetString(313378010))
+        comboBoxRepeatTimes.Text = StringDecoder.GetString(313378010)
     End Sub
     Public Sub ToPlay(ByRef tmpFileURL As String)
         On Error Resume Next
         If 1 = 1 Then
             ' The path is kept so OnPlayToggleClick can restart the file after playback stops.
             GlobalState.Separator = tmpFileURL
-            GetMediaPlayer.Visible = True
-            GetMediaPlayer.URL = tmpFileURL
-            GetMediaPlayer.Ctlcontrols.play()
+            axWindowsMediaPlayer.Visible = True
+            axWindowsMediaPlayer.URL = tmpFileURL
+            axWindowsMediaPlayer.Ctlcontrols.play()
             ' The rate is set after play(). Speed value 5 gives 1.5 and -3 gives 0.7. With On
             ' Error Resume Next, a failing step is skipped and the rest still run.
-            GetMediaPlayer.settings.rate = 1 + (SpeedUpDown.Value / 10)
+            axWindowsMediaPlayer.settings.rate = 1 + (numericUpDownPlayingSpeed.Value / 10)
         End If
     End Sub
     '播放器
     Private Sub OnStartMarkerTick(ByVal sender As System.Object, ByVal e As System.EventArgs)
         ' currentPosition is read only while paused or playing.
-        If GetMediaPlayer.playState = WMPLib.WMPPlayState.wmppsPaused Or GetMediaPlayer.playState = WMPLib.WMPPlayState.wmppsPlaying Then
-            GlobalState.TimeoutSeconds = GetMediaPlayer.Ctlcontrols.currentPosition
-            TextBox4.Text = FormatTime(CDec(GlobalState.TimeoutSeconds))
+        If axWindowsMediaPlayer.playState = WMPLib.WMPPlayState.wmppsPaused Or axWindowsMediaPlayer.playState = WMPLib.WMPPlayState.wmppsPlaying Then
+            GlobalState.TimeoutSeconds = axWindowsMediaPlayer.Ctlcontrols.currentPosition
+            labelStartPosition.Text = FormatTime(CDec(GlobalState.TimeoutSeconds))
             '同步
-            If IsNumeric(TextBox4.Text.Substring(0, 1)) And IsNumeric(TextBox5.Text.Substring(0, 1)) = True And Button1.Text = StringDecoder.GetString(313387335) & CodeTable.Labels(CodeTable.Code11) AndAlso _currentTrackIndex > -1 AndAlso _isActivated = True Then
-                SearchIsOk.SelectedIndex = _currentTrackIndex   '同步
+            If IsNumeric(labelStartPosition.Text.Substring(0, 1)) And IsNumeric(labelEndPosition.Text.Substring(0, 1)) = True And buttonRepeat.Text = StringDecoder.GetString(313387335) & CodeTable.Labels(CodeTable.Code11) AndAlso _currentTrackIndex > -1 AndAlso _isActivated = True Then
+                listBoxBookmarks.SelectedIndex = _currentTrackIndex   '同步
                 ' Saving drops the first three characters of each entry with Substring(3), so the
                 ' times must start after that prefix.
-                SearchIsOk.Items(_currentTrackIndex) = Space(1) & StringDecoder.GetString(313387388) & Space(1) & TextBox4.Text & StringDecoder.GetString(313379635) & TextBox5.Text '内容
+                listBoxBookmarks.Items(_currentTrackIndex) = Space(1) & StringDecoder.GetString(313387388) & Space(1) & labelStartPosition.Text & StringDecoder.GetString(313379635) & labelEndPosition.Text '内容
             End If
         End If
     End Sub
     Private Sub OnEndMarkerTick(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        If GetMediaPlayer.playState = WMPLib.WMPPlayState.wmppsPaused Or GetMediaPlayer.playState = WMPLib.WMPPlayState.wmppsPlaying Then
-            GlobalState.DelaySeconds = GetMediaPlayer.Ctlcontrols.currentPosition
-            TextBox5.Text = FormatTime(CDec(GlobalState.DelaySeconds))
+        If axWindowsMediaPlayer.playState = WMPLib.WMPPlayState.wmppsPaused Or axWindowsMediaPlayer.playState = WMPLib.WMPPlayState.wmppsPlaying Then
+            GlobalState.DelaySeconds = axWindowsMediaPlayer.Ctlcontrols.currentPosition
+            labelEndPosition.Text = FormatTime(CDec(GlobalState.DelaySeconds))
             '同步
-            If IsNumeric(TextBox4.Text.Substring(0, 1)) And IsNumeric(TextBox5.Text.Substring(0, 1)) = True And Button1.Text = StringDecoder.GetString(313387335) & CodeTable.Labels(CodeTable.Code11) AndAlso _currentTrackIndex > -1 AndAlso _isActivated = True Then
-                SearchIsOk.SelectedIndex = _currentTrackIndex   '同步
-                SearchIsOk.Items(_currentTrackIndex) = Space(1) & StringDecoder.GetString(313387388) & Space(1) & TextBox4.Text & StringDecoder.GetString(313379635) & TextBox5.Text '内容
+            If IsNumeric(labelStartPosition.Text.Substring(0, 1)) And IsNumeric(labelEndPosition.Text.Substring(0, 1)) = True And buttonRepeat.Text = StringDecoder.GetString(313387335) & CodeTable.Labels(CodeTable.Code11) AndAlso _currentTrackIndex > -1 AndAlso _isActivated = True Then
+                listBoxBookmarks.SelectedIndex = _currentTrackIndex   '同步
+                listBoxBookmarks.Items(_currentTrackIndex) = Space(1) & StringDecoder.GetString(313387388) & Space(1) & labelStartPosition.Text & StringDecoder.GetString(313379635) & labelEndPosition.Text '内容
             End If
         End If
     End Sub
     '反复播放
     Private Sub OnPlaybackTick(ByVal sender As System.Object, ByVal e As System.EventArgs)
         '再听
-        If GetMediaPlayer.Ctlcontrols.currentPosition >= GlobalState.DelaySeconds Then
+        If axWindowsMediaPlayer.Ctlcontrols.currentPosition >= GlobalState.DelaySeconds Then
             '重复
             _elapsedSeconds = _elapsedSeconds + 1
             ' 0 means repeat without limit. With "3", passes 1 to 3 seek back, so the segment
             ' plays 4 times, and pass 4 hands off to OnPlayToggleClick, which switches the button
             ' back to its idle label.
-            If CInt(SelectedTimeCombo.Text) > 0 And _elapsedSeconds > CInt(SelectedTimeCombo.Text) Then
-                OnPlayToggleClick(Button1, New EventArgs)
+            If CInt(comboBoxRepeatTimes.Text) > 0 And _elapsedSeconds > CInt(comboBoxRepeatTimes.Text) Then
+                OnPlayToggleClick(buttonRepeat, New EventArgs)
             Else
-                labTime.Text = _elapsedSeconds.ToString
+                labelShowRepeatTimes.Text = _elapsedSeconds.ToString
                 ' Seeking back puts the position below the end mark, so each pass is counted only
                 ' once.
-                GetMediaPlayer.Ctlcontrols.currentPosition = GlobalState.TimeoutSeconds
+                axWindowsMediaPlayer.Ctlcontrols.currentPosition = GlobalState.TimeoutSeconds
             End If
         End If
 
     End Sub
     Private Sub OnPlayToggleClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
         '开始播放
-        If GetMediaPlayer.playState = WMPLib.WMPPlayState.wmppsUndefined Then Exit Sub
+        If axWindowsMediaPlayer.playState = WMPLib.WMPPlayState.wmppsUndefined Then Exit Sub
         ' A box that does not start with a digit counts as unset: the start defaults to 0 and the
         ' end to the media duration.
-        If IsNumeric(TextBox4.Text.Substring(0, 1)) = False Then
+        If IsNumeric(labelStartPosition.Text.Substring(0, 1)) = False Then
             GlobalState.TimeoutSeconds = 0
-            TextBox4.Text = FormatTime(CDec(GlobalState.TimeoutSeconds))
+            labelStartPosition.Text = FormatTime(CDec(GlobalState.TimeoutSeconds))
         End If
 
-        If IsNumeric(TextBox5.Text.Substring(0, 1)) = False Then
-            GlobalState.DelaySeconds = (GetMediaPlayer.currentMedia.duration)
-            TextBox5.Text = FormatTime(CDec(GlobalState.DelaySeconds))
+        If IsNumeric(labelEndPosition.Text.Substring(0, 1)) = False Then
+            GlobalState.DelaySeconds = (axWindowsMediaPlayer.currentMedia.duration)
+            labelEndPosition.Text = FormatTime(CDec(GlobalState.DelaySeconds))
         End If
-        If GetMediaPlayer.playState = WMPLib.WMPPlayState.wmppsPlaying Or GetMediaPlayer.playState = WMPLib.WMPPlayState.wmppsPaused Then
+        If axWindowsMediaPlayer.playState = WMPLib.WMPPlayState.wmppsPlaying Or axWindowsMediaPlayer.playState = WMPLib.WMPPlayState.wmppsPaused Then
             ' Marks set in the wrong order are swapped, so 12.5 and 4.0 become start 4.0 and end
             ' 12.5. OnPlaybackTick relies on start < end.
             If GlobalState.TimeoutSeconds > GlobalState.DelaySeconds Then
                 _positionSeconds = GlobalState.TimeoutSeconds
                 GlobalState.TimeoutSeconds = GlobalState.DelaySeconds
                 GlobalState.DelaySeconds = _positionSeconds
-                TextBox4.Text = FormatTime(CDec(GlobalState.TimeoutSeconds))
-                TextBox5.Text = FormatTime(CDec(GlobalState.DelaySeconds))
+                labelStartPosition.Text = FormatTime(CDec(GlobalState.TimeoutSeconds))
+                labelEndPosition.Text = FormatTime(CDec(GlobalState.DelaySeconds))
             End If
             ' The button text is the loop state: the Code52 label means idle and the Code11 label
             ' means looping.
-            If Button1.Text = StringDecoder.GetString(313387335) & CodeTable.Labels(CodeTable.Code52) Then
-                Button1.Text = StringDecoder.GetString(313387335) & CodeTable.Labels(CodeTable.Code11)
-                GetMediaPlayer.Ctlcontrols.currentPosition = GlobalState.TimeoutSeconds
+            If buttonRepeat.Text = StringDecoder.GetString(313387335) & CodeTable.Labels(CodeTable.Code52) Then
+                buttonRepeat.Text = StringDecoder.GetString(313387335) & CodeTable.Labels(CodeTable.Code11)
+                axWindowsMediaPlayer.Ctlcontrols.currentPosition = GlobalState.TimeoutSeconds
                 ' The repeat count restarts from zero for each new loop.
                 ResetElapsedSeconds()
-                TrackBar1.Enabled = True
+                timerRepeat.Enabled = True
             Else
-                Button1.Text = StringDecoder.GetString(313387335) & CodeTable.Labels(CodeTable.Code52)
-                TrackBar1.Enabled = False
+                buttonRepeat.Text = StringDecoder.GetString(313387335) & CodeTable.Labels(CodeTable.Code52)
+                timerRepeat.Enabled = False
             End If
         End If
         '-
-        If GetMediaPlayer.playState = WMPLib.WMPPlayState.wmppsStopped And File.Exists(GlobalState.Separator) = True Then
+        If axWindowsMediaPlayer.playState = WMPLib.WMPPlayState.wmppsStopped And File.Exists(GlobalState.Separator) = True Then
             If GlobalState.TimeoutSeconds > GlobalState.DelaySeconds Then
                 _positionSeconds = GlobalState.TimeoutSeconds
                 GlobalState.TimeoutSeconds = GlobalState.DelaySeconds
                 GlobalState.DelaySeconds = _positionSeconds
-                TextBox4.Text = FormatTime(CDec(GlobalState.TimeoutSeconds))
-                TextBox5.Text = FormatTime(CDec(GlobalState.DelaySeconds))
+                labelStartPosition.Text = FormatTime(CDec(GlobalState.TimeoutSeconds))
+                labelEndPosition.Text = FormatTime(CDec(GlobalState.DelaySeconds))
             End If
-            If Button1.Text = StringDecoder.GetString(313387335) & CodeTable.Labels(CodeTable.Code52) Then
-                Button1.Text = StringDecoder.GetString(313387335) & CodeTable.Labels(CodeTable.Code11)
+            If buttonRepeat.Text = StringDecoder.GetString(313387335) & CodeTable.Labels(CodeTable.Code52) Then
+                buttonRepeat.Text = StringDecoder.GetString(313387335) & CodeTable.Labels(CodeTable.Code11)
                 ToPlay(GlobalState.Separator)
-                GetMediaPlayer.Ctlcontrols.currentPosition = GlobalState.TimeoutSeconds
+                axWindowsMediaPlayer.Ctlcontrols.currentPosition = GlobalState.TimeoutSeconds
                 ResetElapsedSeconds()
-                TrackBar1.Enabled = True
+                timerRepeat.Enabled = True
             Else
-                Button1.Text = StringDecoder.GetString(313387335) & CodeTable.Labels(CodeTable.Code52)
-                TrackBar1.Enabled = False
+                buttonRepeat.Text = StringDecoder.GetString(313387335) & CodeTable.Labels(CodeTable.Code52)
+                timerRepeat.Enabled = False
             End If
         End If
         '-
-        If Button1.Text = StringDecoder.GetString(313387335) & CodeTable.Labels(CodeTable.Code52) Then
-            Button1.BackColor = System.Drawing.Color.Transparent
-            Button1.ForeColor = System.Drawing.Color.Black
-            For kk3 As Integer = 0 To SearchIsOk.Items.Count - 1
-                SearchIsOk.Items(kk3) = Space(3) & SearchIsOk.Items(kk3).ToString.Substring(3)
+        If buttonRepeat.Text = StringDecoder.GetString(313387335) & CodeTable.Labels(CodeTable.Code52) Then
+            buttonRepeat.BackColor = System.Drawing.Color.Transparent
+            buttonRepeat.ForeColor = System.Drawing.Color.Black
+            For kk3 As Integer = 0 To listBoxBookmarks.Items.Count - 1
+                listBoxBookmarks.Items(kk3) = Space(3) & listBoxBookmarks.Items(kk3).ToString.Substring(3)
             Next kk3
         Else
             ' Cleared so the marker ticks stop rewriting list entries until it is set again.
             _isActivated = False
-            Button1.BackColor = System.Drawing.Color.Blue
-            Button1.ForeColor = System.Drawing.Color.Yellow
+            buttonRepeat.BackColor = System.Drawing.Color.Blue
+            buttonRepeat.ForeColor = System.Drawing.Color.Yellow
         End If
     End Sub
     '退出
@@ -212,14 +210,14 @@ Partial Public Class FormMain
     Public Sub ExitTheApp()
         ' With no list file path yet, or a path whose file is gone, there is nothing to compare
         ' against, so only Save As is offered.
-        If GlobalState.Prefix = String.Empty And SearchIsOk.Items.Count > 0 Then
+        If GlobalState.Prefix = String.Empty And listBoxBookmarks.Items.Count > 0 Then
             If MessageBox.Show(CodeTable.Labels(CodeTable.Code22), GlobalState.Banner, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes Then
-                OnSavePlaylistAsClick(GetOpenMenuItem, New EventArgs)
+                OnSavePlaylistAsClick(menuFileOpenDictation, New EventArgs)
             End If
         End If
-        If Not File.Exists(GlobalState.Prefix) And Not GlobalState.Prefix = String.Empty And SearchIsOk.Items.Count > 0 Then
+        If Not File.Exists(GlobalState.Prefix) And Not GlobalState.Prefix = String.Empty And listBoxBookmarks.Items.Count > 0 Then
             If MessageBox.Show(CodeTable.Labels(CodeTable.Code22), GlobalState.Banner, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes Then
-                OnSavePlaylistAsClick(GetOpenMenuItem, New EventArgs)
+                OnSavePlaylistAsClick(menuFileOpenDictation, New EventArgs)
             End If
         End If
         '保存已处理文件，处理顺序已变，提示是否保存
@@ -227,7 +225,7 @@ Partial Public Class FormMain
         ' The saved list file holds one header line, then one entry per line without the
         ' three-character display prefix. A different line count or any differing line counts as a
         ' change and offers to overwrite the file.
-        If File.Exists(GlobalState.Prefix) And SearchIsOk.Items.Count > 0 Then
+        If File.Exists(GlobalState.Prefix) And listBoxBookmarks.Items.Count > 0 Then
             Dim s1 As String
             Dim s2 As String
             Dim saveN3 As Boolean = False
@@ -242,13 +240,13 @@ Partial Public Class FormMain
             ' read that returns Nothing. Subtracting the header line as well gives the entry
             ' count. For example, a header plus 3 entries is 4 lines, the loop runs 5 times, and 5
             ' - 2 = 3 matches 3 list items.
-            If vQ - 2 <> SearchIsOk.Items.Count Then
+            If vQ - 2 <> listBoxBookmarks.Items.Count Then
                 If MessageBox.Show(CodeTable.Labels(CodeTable.Code8) & StringDecoder.GetString(313387380), GlobalState.Banner, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes Then
                     Using sWriter3 As New StreamWriter(GlobalState.Prefix)
                         vQ = 0
                         sWriter3.WriteLine(StringDecoder.GetString(313387372))
-                        For vQ = 0 To SearchIsOk.Items.Count - 1
-                            sWriter3.WriteLine(SearchIsOk.Items(vQ).ToString.Substring(3))
+                        For vQ = 0 To listBoxBookmarks.Items.Count - 1
+                            sWriter3.WriteLine(listBoxBookmarks.Items(vQ).ToString.Substring(3))
                         Next vQ
                         sWriter3.Close()
                     End Using
@@ -261,8 +259,8 @@ Partial Public Class FormMain
                     ' Skips the header so that entry vQ is compared with file line vQ + 1,
                     ' stopping at the first mismatch.
                     s2 = sR4.ReadLine
-                    For vQ = 0 To SearchIsOk.Items.Count - 1
-                        s1 = SearchIsOk.Items(vQ)
+                    For vQ = 0 To listBoxBookmarks.Items.Count - 1
+                        s1 = listBoxBookmarks.Items(vQ)
                         s1 = s1.Substring(3)
                         s2 = sR4.ReadLine
                         If s1 <> s2 Then
@@ -277,8 +275,8 @@ Partial Public Class FormMain
                             Try
                                 vQ = 0
                                 sWrite5.WriteLine(StringDecoder.GetString(313387372))
-                                For vQ = 0 To SearchIsOk.Items.Count - 1
-                                    sWrite5.WriteLine(SearchIsOk.Items(vQ).ToString.Substring(3))
+                                For vQ = 0 To listBoxBookmarks.Items.Count - 1
+                                    sWrite5.WriteLine(listBoxBookmarks.Items(vQ).ToString.Substring(3))
                                 Next vQ
                                 sWrite5.Close()
                             Finally
@@ -323,13 +321,13 @@ Partial Public Class FormMain
         OpenFileDialog7.Filter = GlobalState.DefaultLocale
         If OpenFileDialog7.ShowDialog() = DialogResult.OK Then
             ' Unless ToolTipText has that value, a file failing IsExpectedTrackFile aborts the
-            ' open, after optionally showing FormInfo.
+            ' open, after optionally showing FormActivate.
             If Not GlobalState.ToolTipText = StringDecoder.GetString(313380688) Then
                 If Not IsExpectedTrackFile(OpenFileDialog7.FileName) Then
                     '提示是否恢复
                     If MessageBox.Show(GlobalState.Copyright, GlobalState.Banner, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes Then
                         GlobalState.IsEnabled = True
-                        My.Forms.FormInfo.Show()
+                        My.Forms.FormActivate.Show()
                     End If
                     Exit Sub
                 End If
@@ -347,20 +345,20 @@ Partial Public Class FormMain
                     Exit Sub
                 End If
             End If
-            TrackBar1.Enabled = False
-            Button1.Text = StringDecoder.GetString(313387335) & CodeTable.Labels(CodeTable.Code52)
-            Button1.BackColor = System.Drawing.Color.Transparent
-            Button1.ForeColor = System.Drawing.Color.Black
-            For kk3 As Integer = 0 To SearchIsOk.Items.Count - 1
-                SearchIsOk.Items(kk3) = Space(3) & SearchIsOk.Items(kk3).ToString.Substring(3)
+            timerRepeat.Enabled = False
+            buttonRepeat.Text = StringDecoder.GetString(313387335) & CodeTable.Labels(CodeTable.Code52)
+            buttonRepeat.BackColor = System.Drawing.Color.Transparent
+            buttonRepeat.ForeColor = System.Drawing.Color.Black
+            For kk3 As Integer = 0 To listBoxBookmarks.Items.Count - 1
+                listBoxBookmarks.Items(kk3) = Space(3) & listBoxBookmarks.Items(kk3).ToString.Substring(3)
             Next kk3
-            If SearchIsOk.Items.Count > 0 Then SearchIsOk.SelectedIndex = -1
+            If listBoxBookmarks.Items.Count > 0 Then listBoxBookmarks.SelectedIndex = -1
             GlobalState.Placement.FileName = My.Computer.FileSystem.GetFileInfo(OpenFileDialog7.FileName).DirectoryName
             '显示文件名到完整
             GlobalState.Separator = Trim(GlobalState.Separator)
-            TextBox6.Text = GlobalState.Separator
+            labelDictationMaterial.Text = GlobalState.Separator
             ' Scans back for the last marker character and compares the tail, marker included.
-            ' Index 0 is never checked. If no marker is found, SpeedUpDown keeps its current
+            ' Index 0 is never checked. If no marker is found, numericUpDownPlayingSpeed keeps its current
             ' state.
             For charIndex = GlobalState.Separator.Length - 1 To 1 Step -1
                 folderForFile = GlobalState.Separator.Substring(charIndex, 1)
@@ -368,11 +366,11 @@ Partial Public Class FormMain
                     folderForFile = GlobalState.Separator.Substring(charIndex, GlobalState.Separator.Length - charIndex)
                     Select Case folderForFile
                         Case StringDecoder.GetString(313387207), StringDecoder.GetString(313387260), StringDecoder.GetString(313387241)
-                            SpeedUpDown.Enabled = True
+                            numericUpDownPlayingSpeed.Enabled = True
                         Case Else
                             ' Speed is reset to 0 before disabling, so ToPlay then uses rate 1.
-                            SpeedUpDown.Value = 0
-                            SpeedUpDown.Enabled = False
+                            numericUpDownPlayingSpeed.Value = 0
+                            numericUpDownPlayingSpeed.Enabled = False
                     End Select
                     Exit For
                 End If
@@ -420,7 +418,7 @@ cwcw3:
         My.Forms.FormAbout.Show()
     End Sub
     Private Sub ShowAboutWindow()
-        My.Forms.FormAbout.Show()
+        My.Forms.FormDownloadDictationMaterial.Show()
     End Sub
     Private Sub OnPaintPendingLayout(ByVal e As Object, ByVal s As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
         ' _isPlaying marks a pending layout. Resize skips layout while it is set, and the next
@@ -436,43 +434,43 @@ cwcw3:
     End Sub
     Private Sub LayoutControls()
         '状态栏定位
-        Panel1.Top = Me.Height - Panel1.Height - MenuStrip1.Height - GlobalState.GetSystemMetrics(69) * 1
-        Panel1.Width = Me.Width
+        panelDictation.Top = Me.Height - panelDictation.Height - menuMain.Height - GlobalState.GetSystemMetrics(69) * 1
+        panelDictation.Width = Me.Width
         '状态内容占位
-        Label7.Width = Panel1.Width - 10
+        textBoxDictation.Width = panelDictation.Width - 10
         '信息窗占位
-        GetTitleLabel.Left = Label7.Right - GetTitleLabel.Width
+        labelTextBoxDictationVisible.Left = textBoxDictation.Right - labelTextBoxDictationVisible.Width
         '状态栏之间空隙自占位
-        ToolStripStatusLabel10.Width = Panel1.Width - GetTitleLabel.Width - 20
+        labelDictationMaterial.Width = panelDictation.Width - labelTextBoxDictationVisible.Width - 20
         '命令窗定位
-        TextBoxCommand.Top = MenuStrip1.Height
-        TextBoxCommand.Left = Me.Width - TextBoxCommand.Width
+        groupBoxBookmark.Top = menuMain.Height
+        groupBoxBookmark.Left = Me.Width - groupBoxBookmark.Width
         '命令窗高度
-        TextBoxCommand.Height = Panel1.Top - MenuStrip1.Height
-        SearchIsOk.Height = TextBoxCommand.Height - SearchIsOk.Top
+        groupBoxBookmark.Height = panelDictation.Top - menuMain.Height
+        listBoxBookmarks.Height = groupBoxBookmark.Height - listBoxBookmarks.Top
 
         '播放选择窗
-        TextBox1.Top = Me.Height - TextBox1.Height - Panel1.Height - MenuStrip1.Height - GlobalState.GetSystemMetrics(69) * 1
-        TextBox1.Width = TextBoxCommand.Left
-        GetStatusLabel.Left = ComboChoose.Right + 1
-        CheckBox8.Left = GetStatusLabel.Left
-        SpeedUpDown.Left = GetStatusLabel.Right + 1
-        TextBox3.Left = SpeedUpDown.Right + 1
-        TextBox7.Left = TextBox1.Width - Label8.Width
-        TextBox8.Left = TextBox1.Width - TextBox7.Width - 2
+        panelPlay.Top = Me.Height - panelPlay.Height - panelDictation.Height - menuMain.Height - GlobalState.GetSystemMetrics(69) * 1
+        panelPlay.Width = groupBoxBookmark.Left
+        labelSpeed.Left = toolStrip.Right + 1
+        labelVolume.Left = labelSpeed.Left
+        numericUpDownPlayingSpeed.Left = labelSpeed.Right + 1
+        numericUpDownVolume.Left = numericUpDownPlayingSpeed.Right + 1
+        labelProgressBack.Left = panelPlay.Width - webBrowserAdsCheck.Width
+        labelProgressTop.Left = panelPlay.Width - labelProgressBack.Width - 2
         '声明条
-        Me.Label8.Top = Me.TextBoxCommand.Top
-        ' Label8.Left sets the player width, so Label8 must be positioned first.
-        Me.Label8.Left = Me.Width - Me.Label8.Width - Me.TextBoxCommand.Width
-        Me.Label8.Height = Me.TextBox1.Top
+        Me.webBrowserAdsCheck.Top = Me.groupBoxBookmark.Top
+        ' webBrowserAdsCheck.Left sets the player width, so webBrowserAdsCheck must be positioned first.
+        Me.webBrowserAdsCheck.Left = Me.Width - Me.webBrowserAdsCheck.Width - Me.groupBoxBookmark.Width
+        Me.webBrowserAdsCheck.Height = Me.panelPlay.Top
         '播放器
-        Me.GetMediaPlayer.Top = Me.TextBoxCommand.Top
-        Me.GetMediaPlayer.Height = Me.TextBox1.Top
-        Me.GetMediaPlayer.Width = Me.Label8.Left
-        Me.GetNoticeLabel.Left = Me.GetMediaPlayer.Width - Me.GetNoticeLabel.Width
-        Me.GetNoticeLabel.Top = Me.GetMediaPlayer.Top
-        Me.GetSupportLink.Left = Me.GetTitleLabel.Left - Me.GetSupportLink.Width
-        Me.GetPreviewBrowser.Left = GlobalState.DefaultLimit
+        Me.axWindowsMediaPlayer.Top = Me.groupBoxBookmark.Top
+        Me.axWindowsMediaPlayer.Height = Me.panelPlay.Top
+        Me.axWindowsMediaPlayer.Width = Me.webBrowserAdsCheck.Left
+        Me.labelPlayingTime.Left = Me.axWindowsMediaPlayer.Width - Me.labelPlayingTime.Width
+        Me.labelPlayingTime.Top = Me.axWindowsMediaPlayer.Top
+        Me.linkLabelDownloadDictationMaterial.Left = Me.labelTextBoxDictationVisible.Left - Me.linkLabelDownloadDictationMaterial.Width
+        Me.webBrowserAdsPlay.Left = GlobalState.DefaultLimit
     End Sub
     Private Sub OnPlaylistOpenClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
         RetractStart()

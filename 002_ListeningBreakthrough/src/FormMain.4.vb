@@ -7,13 +7,6 @@ Imports Microsoft.Win32
 Partial Public Class FormMain
     Inherits System.Windows.Forms.Form
 
-    ''' <summary>
-    ''' ANSI form of the psapi call: the caller passes a preallocated String buffer and its size,
-    ''' and the return value is the number of characters written.
-    ''' </summary>
-    Private Declare Function GetModuleFileNameExA2 Lib "psapi" Alias "GetModuleFileNameExA" (ByVal hProcess As Integer, ByVal hModule As Integer, ByVal fileName As String, _
-ByVal size As Integer) As Integer
-
 
     ''' <summary>
     ''' Steps the begin time back by a tenth of a second. If the begin box still shows its label
@@ -22,29 +15,29 @@ ByVal size As Integer) As Integer
     Private Sub RetractStart()
 
         ' In any play state other than paused, playing or stopped, the nudge does nothing.
-        If GetMediaPlayer.playState = wmppsPaused Or GetMediaPlayer.playState = wmppsPlaying Or GetMediaPlayer.playState = wmppsStopped Then
+        If axWindowsMediaPlayer.playState = wmppsPaused Or axWindowsMediaPlayer.playState = wmppsPlaying Or axWindowsMediaPlayer.playState = wmppsStopped Then
             ' A leading digit is what tells a formatted time from the label text that
             ' ApplyLabelTexts puts in the box.
-            If Not IsNumeric(TextBoxBeginTime.Text.Substring(0, 1)) Then
-                GlobalState.TimeoutSeconds = GetMediaPlayer.Ctlcontrols.currentPosition
-                TextBoxBeginTime.Text = FormatTime(GlobalState.TimeoutSeconds)
+            If Not IsNumeric(labelStartPosition.Text.Substring(0, 1)) Then
+                GlobalState.TimeoutSeconds = axWindowsMediaPlayer.Ctlcontrols.currentPosition
+                labelStartPosition.Text = FormatTime(GlobalState.TimeoutSeconds)
                 Exit Sub
             End If
             ' The floor of 0.1 keeps the begin time from going below zero.
             If GlobalState.TimeoutSeconds >= 0.1 Then
                 GlobalState.TimeoutSeconds = GlobalState.TimeoutSeconds - 0.1
-                TextBoxBeginTime.Text = FormatTime(GlobalState.TimeoutSeconds)
+                labelStartPosition.Text = FormatTime(GlobalState.TimeoutSeconds)
             End If
 
             ' The list row is rewritten only when both boxes hold times, the source label shows
             ' the Code11 text and a row is current. ApplyLabelTexts sets that label to the Code52
             ' text, so this also depends on what sets it later.
-            If IsNumeric(TextBoxBeginTime.Text.Substring(0, 1)) And IsNumeric(TextBoxEndTime.Text.Substring(0, 1)) And LabelSourceText.Text = StringDecoder.GetString(313387335) + CodeTable.Labels(CodeTable.Code11) AndAlso _currentTrackIndex > -1 Then
-                ' The row must be selected first because ListBoxTracks.Text returns the selected
+            If IsNumeric(labelStartPosition.Text.Substring(0, 1)) And IsNumeric(labelEndPosition.Text.Substring(0, 1)) And buttonRepeat.Text = StringDecoder.GetString(313387335) + CodeTable.Labels(CodeTable.Code11) AndAlso _currentTrackIndex > -1 Then
+                ' The row must be selected first because listBoxBookmarks.Text returns the selected
                 ' item's text.
-                ListBoxTracks.SelectedIndex = _currentTrackIndex
+                listBoxBookmarks.SelectedIndex = _currentTrackIndex
                 ' _activationKey is reused here as scratch space for the row's text.
-                _activationKey = ListBoxTracks.Text
+                _activationKey = listBoxBookmarks.Text
                 Dim all As Boolean
                 ' The first three characters are a marker prefix: either the decoded marker
                 ' between two spaces, or three spaces. The marker is kept when the row is rebuilt.
@@ -62,12 +55,12 @@ ByVal size As Integer) As Integer
                         ' old times.
                         If _isActivated = True Then
 
-                            ListBoxTracks.Items(_currentTrackIndex) = Space(1) + StringDecoder.GetString(313387388) + Space(1) + TextBoxBeginTime.Text + StringDecoder.GetString(313379635) + TextBoxEndTime.Text + _activationKey
+                            listBoxBookmarks.Items(_currentTrackIndex) = Space(1) + StringDecoder.GetString(313387388) + Space(1) + labelStartPosition.Text + StringDecoder.GetString(313379635) + labelEndPosition.Text + _activationKey
 
                         End If
                     Else
                         If _isActivated = True Then
-                            ListBoxTracks.Items(_currentTrackIndex) = Space(3) + TextBoxBeginTime.Text + StringDecoder.GetString(313379635) + TextBoxEndTime.Text + _activationKey
+                            listBoxBookmarks.Items(_currentTrackIndex) = Space(3) + labelStartPosition.Text + StringDecoder.GetString(313379635) + labelEndPosition.Text + _activationKey
 
                         End If
 
@@ -75,12 +68,12 @@ ByVal size As Integer) As Integer
                 Else
                     If all = True Then
                         If _isActivated = True Then
-                            ListBoxTracks.Items(_currentTrackIndex) = Space(1) + StringDecoder.GetString(313387388) + Space(1) + TextBoxBeginTime.Text + StringDecoder.GetString(313379635) + TextBoxEndTime.Text
+                            listBoxBookmarks.Items(_currentTrackIndex) = Space(1) + StringDecoder.GetString(313387388) + Space(1) + labelStartPosition.Text + StringDecoder.GetString(313379635) + labelEndPosition.Text
 
                         End If
                     Else
                         If _isActivated = True Then
-                            ListBoxTracks.Items(_currentTrackIndex) = Space(3) + TextBoxBeginTime.Text + StringDecoder.GetString(313379635) + TextBoxEndTime.Text
+                            listBoxBookmarks.Items(_currentTrackIndex) = Space(3) + labelStartPosition.Text + StringDecoder.GetString(313379635) + labelEndPosition.Text
 
                         End If
 
@@ -103,35 +96,35 @@ ByVal size As Integer) As Integer
     ''' Mode 0 adds a tenth of a second. Any other mode only redraws the current begin time.
     ''' </summary>
     Private Sub AdvanceStart(ByVal mode As Int16)
-        If GetMediaPlayer.playState = wmppsPaused Or GetMediaPlayer.playState = wmppsPlaying Or GetMediaPlayer.playState = wmppsStopped Then
-            If Not IsNumeric(TextBoxBeginTime.Text.Substring(0, 1)) Then
-                GlobalState.TimeoutSeconds = GetMediaPlayer.Ctlcontrols.currentPosition
-                TextBoxBeginTime.Text = FormatTime(GlobalState.TimeoutSeconds)
+        If axWindowsMediaPlayer.playState = wmppsPaused Or axWindowsMediaPlayer.playState = wmppsPlaying Or axWindowsMediaPlayer.playState = wmppsStopped Then
+            If Not IsNumeric(labelStartPosition.Text.Substring(0, 1)) Then
+                GlobalState.TimeoutSeconds = axWindowsMediaPlayer.Ctlcontrols.currentPosition
+                labelStartPosition.Text = FormatTime(GlobalState.TimeoutSeconds)
                 Exit Sub
             End If
             ' With an end time set, the begin time advances only while it is below the end time.
             ' Without one, the media duration is the limit.
-            If IsNumeric(TextBoxEndTime.Text.Substring(0, 1)) Then
+            If IsNumeric(labelEndPosition.Text.Substring(0, 1)) Then
                 If GlobalState.TimeoutSeconds < GlobalState.DelaySeconds Then
 
                     If mode = 0 Then
                         GlobalState.TimeoutSeconds += 0.1
                     End If
-                    TextBoxBeginTime.Text = FormatTime(GlobalState.TimeoutSeconds)
+                    labelStartPosition.Text = FormatTime(GlobalState.TimeoutSeconds)
                 End If
             Else
-                If GlobalState.TimeoutSeconds < GetMediaPlayer.currentMedia.duration Then
+                If GlobalState.TimeoutSeconds < axWindowsMediaPlayer.currentMedia.duration Then
                     If mode = 0 Then
                         GlobalState.TimeoutSeconds += 0.1
                     End If
-                    TextBoxBeginTime.Text = FormatTime(GlobalState.TimeoutSeconds)
+                    labelStartPosition.Text = FormatTime(GlobalState.TimeoutSeconds)
                 End If
 
             End If
 
-            If IsNumeric(TextBoxBeginTime.Text.Substring(0, 1)) And IsNumeric(TextBoxEndTime.Text.Substring(0, 1)) And LabelSourceText.Text = StringDecoder.GetString(313387335) + CodeTable.Labels(CodeTable.Code11) AndAlso _currentTrackIndex > -1 Then
-                ListBoxTracks.SelectedIndex = _currentTrackIndex
-                _activationKey = ListBoxTracks.Text
+            If IsNumeric(labelStartPosition.Text.Substring(0, 1)) And IsNumeric(labelEndPosition.Text.Substring(0, 1)) And buttonRepeat.Text = StringDecoder.GetString(313387335) + CodeTable.Labels(CodeTable.Code11) AndAlso _currentTrackIndex > -1 Then
+                listBoxBookmarks.SelectedIndex = _currentTrackIndex
+                _activationKey = listBoxBookmarks.Text
                 Dim all As Boolean
                 If _activationKey.Substring(0, 3) = Space(1) + StringDecoder.GetString(313387388) + Space(1) Then
                     all = True
@@ -143,12 +136,12 @@ ByVal size As Integer) As Integer
                     If all = True Then
                         If _isActivated = True Then
 
-                            ListBoxTracks.Items(_currentTrackIndex) = Space(1) + StringDecoder.GetString(313387388) + Space(1) + TextBoxBeginTime.Text + StringDecoder.GetString(313379635) + TextBoxEndTime.Text + _activationKey
+                            listBoxBookmarks.Items(_currentTrackIndex) = Space(1) + StringDecoder.GetString(313387388) + Space(1) + labelStartPosition.Text + StringDecoder.GetString(313379635) + labelEndPosition.Text + _activationKey
 
                         End If
                     Else
                         If _isActivated = True Then
-                            ListBoxTracks.Items(_currentTrackIndex) = Space(3) + TextBoxBeginTime.Text + StringDecoder.GetString(313379635) + TextBoxEndTime.Text + _activationKey
+                            listBoxBookmarks.Items(_currentTrackIndex) = Space(3) + labelStartPosition.Text + StringDecoder.GetString(313379635) + labelEndPosition.Text + _activationKey
 
                         End If
 
@@ -156,12 +149,12 @@ ByVal size As Integer) As Integer
                 Else
                     If all = True Then
                         If _isActivated = True Then
-                            ListBoxTracks.Items(_currentTrackIndex) = Space(1) + StringDecoder.GetString(313387388) + Space(1) + TextBoxBeginTime.Text + StringDecoder.GetString(313379635) + TextBoxEndTime.Text
+                            listBoxBookmarks.Items(_currentTrackIndex) = Space(1) + StringDecoder.GetString(313387388) + Space(1) + labelStartPosition.Text + StringDecoder.GetString(313379635) + labelEndPosition.Text
 
                         End If
                     Else
                         If _isActivated = True Then
-                            ListBoxTracks.Items(_currentTrackIndex) = Space(3) + TextBoxBeginTime.Text + StringDecoder.GetString(313379635) + TextBoxEndTime.Text
+                            listBoxBookmarks.Items(_currentTrackIndex) = Space(3) + labelStartPosition.Text + StringDecoder.GetString(313379635) + labelEndPosition.Text
 
                         End If
 
@@ -186,19 +179,19 @@ ByVal size As Integer) As Integer
     ''' </summary>
     Private Sub RetractEnd()
 
-        If GetMediaPlayer.playState = wmppsPaused Or GetMediaPlayer.playState = wmppsPlaying Or GetMediaPlayer.playState = wmppsStopped Then
-            If Not IsNumeric(TextBoxEndTime.Text.Substring(0, 1)) Then
-                GlobalState.DelaySeconds = GetMediaPlayer.Ctlcontrols.currentPosition
-                TextBoxEndTime.Text = FormatTime(GlobalState.DelaySeconds)
+        If axWindowsMediaPlayer.playState = wmppsPaused Or axWindowsMediaPlayer.playState = wmppsPlaying Or axWindowsMediaPlayer.playState = wmppsStopped Then
+            If Not IsNumeric(labelEndPosition.Text.Substring(0, 1)) Then
+                GlobalState.DelaySeconds = axWindowsMediaPlayer.Ctlcontrols.currentPosition
+                labelEndPosition.Text = FormatTime(GlobalState.DelaySeconds)
                 Exit Sub
             End If
             ' With a begin time set, the end time only moves back while it is still above the
             ' begin time.
-            If IsNumeric(TextBoxBeginTime.Text.Substring(0, 1)) Then
+            If IsNumeric(labelStartPosition.Text.Substring(0, 1)) Then
                 If GlobalState.DelaySeconds > GlobalState.TimeoutSeconds Then
 
                     GlobalState.DelaySeconds -= 0.1
-                    TextBoxEndTime.Text = FormatTime(GlobalState.DelaySeconds)
+                    labelEndPosition.Text = FormatTime(GlobalState.DelaySeconds)
 
                 End If
             Else
@@ -207,15 +200,15 @@ ByVal size As Integer) As Integer
                 If GlobalState.DelaySeconds > 0.1 Then
 
                     GlobalState.DelaySeconds -= 0.1
-                    TextBoxEndTime.Text = FormatTime(GlobalState.DelaySeconds)
+                    labelEndPosition.Text = FormatTime(GlobalState.DelaySeconds)
 
                 End If
             End If
 
             ' The row-rewrite rules are the same as in RetractStart.
-            If IsNumeric(TextBoxBeginTime.Text.Substring(0, 1)) And IsNumeric(TextBoxEndTime.Text.Substring(0, 1)) And LabelSourceText.Text = StringDecoder.GetString(313387335) + CodeTable.Labels(CodeTable.Code11) AndAlso _currentTrackIndex > -1 Then
-                ListBoxTracks.SelectedIndex = _currentTrackIndex
-                _activationKey = ListBoxTracks.Text
+            If IsNumeric(labelStartPosition.Text.Substring(0, 1)) And IsNumeric(labelEndPosition.Text.Substring(0, 1)) And buttonRepeat.Text = StringDecoder.GetString(313387335) + CodeTable.Labels(CodeTable.Code11) AndAlso _currentTrackIndex > -1 Then
+                listBoxBookmarks.SelectedIndex = _currentTrackIndex
+                _activationKey = listBoxBookmarks.Text
                 Dim all As Boolean
                 If _activationKey.Substring(0, 3) = Space(1) + StringDecoder.GetString(313387388) + Space(1) Then
                     all = True
@@ -227,12 +220,12 @@ ByVal size As Integer) As Integer
                     If all = True Then
                         If _isActivated = True Then
 
-                            ListBoxTracks.Items(_currentTrackIndex) = Space(1) + StringDecoder.GetString(313387388) + Space(1) + TextBoxBeginTime.Text + StringDecoder.GetString(313379635) + TextBoxEndTime.Text + _activationKey
+                            listBoxBookmarks.Items(_currentTrackIndex) = Space(1) + StringDecoder.GetString(313387388) + Space(1) + labelStartPosition.Text + StringDecoder.GetString(313379635) + labelEndPosition.Text + _activationKey
 
                         End If
                     Else
                         If _isActivated = True Then
-                            ListBoxTracks.Items(_currentTrackIndex) = Space(3) + TextBoxBeginTime.Text + StringDecoder.GetString(313379635) + TextBoxEndTime.Text + _activationKey
+                            listBoxBookmarks.Items(_currentTrackIndex) = Space(3) + labelStartPosition.Text + StringDecoder.GetString(313379635) + labelEndPosition.Text + _activationKey
 
                         End If
 
@@ -240,12 +233,12 @@ ByVal size As Integer) As Integer
                 Else
                     If all = True Then
                         If _isActivated = True Then
-                            ListBoxTracks.Items(_currentTrackIndex) = Space(1) + StringDecoder.GetString(313387388) + Space(1) + TextBoxBeginTime.Text + StringDecoder.GetString(313379635) + TextBoxEndTime.Text
+                            listBoxBookmarks.Items(_currentTrackIndex) = Space(1) + StringDecoder.GetString(313387388) + Space(1) + labelStartPosition.Text + StringDecoder.GetString(313379635) + labelEndPosition.Text
 
                         End If
                     Else
                         If _isActivated = True Then
-                            ListBoxTracks.Items(_currentTrackIndex) = Space(3) + TextBoxBeginTime.Text + StringDecoder.GetString(313379635) + TextBoxEndTime.Text
+                            listBoxBookmarks.Items(_currentTrackIndex) = Space(3) + labelStartPosition.Text + StringDecoder.GetString(313379635) + labelEndPosition.Text
 
                         End If
 
@@ -269,22 +262,22 @@ ByVal size As Integer) As Integer
     ''' </summary>
     Private Sub AdvanceEnd()
 
-        If GetMediaPlayer.playState = wmppsPaused Or GetMediaPlayer.playState = wmppsPlaying Or GetMediaPlayer.playState = wmppsStopped Then
-            If Not IsNumeric(TextBoxEndTime.Text.Substring(0, 1)) Then
-                GlobalState.DelaySeconds = GetMediaPlayer.Ctlcontrols.currentPosition
-                TextBoxEndTime.Text = FormatTime(GlobalState.DelaySeconds)
+        If axWindowsMediaPlayer.playState = wmppsPaused Or axWindowsMediaPlayer.playState = wmppsPlaying Or axWindowsMediaPlayer.playState = wmppsStopped Then
+            If Not IsNumeric(labelEndPosition.Text.Substring(0, 1)) Then
+                GlobalState.DelaySeconds = axWindowsMediaPlayer.Ctlcontrols.currentPosition
+                labelEndPosition.Text = FormatTime(GlobalState.DelaySeconds)
                 Exit Sub
             End If
             ' The check is made before adding, so the end time never passes the media duration.
-            If GlobalState.DelaySeconds + 0.1 <= GetMediaPlayer.currentMedia.duration Then
+            If GlobalState.DelaySeconds + 0.1 <= axWindowsMediaPlayer.currentMedia.duration Then
                 GlobalState.DelaySeconds += 0.1
-                TextBoxEndTime.Text = FormatTime(GlobalState.DelaySeconds)
+                labelEndPosition.Text = FormatTime(GlobalState.DelaySeconds)
             End If
 
             ' The row-rewrite rules are the same as in RetractStart.
-            If IsNumeric(TextBoxBeginTime.Text.Substring(0, 1)) And IsNumeric(TextBoxEndTime.Text.Substring(0, 1)) And LabelSourceText.Text = StringDecoder.GetString(313387335) + CodeTable.Labels(CodeTable.Code11) AndAlso _currentTrackIndex > -1 Then
-                ListBoxTracks.SelectedIndex = _currentTrackIndex
-                _activationKey = ListBoxTracks.Text
+            If IsNumeric(labelStartPosition.Text.Substring(0, 1)) And IsNumeric(labelEndPosition.Text.Substring(0, 1)) And buttonRepeat.Text = StringDecoder.GetString(313387335) + CodeTable.Labels(CodeTable.Code11) AndAlso _currentTrackIndex > -1 Then
+                listBoxBookmarks.SelectedIndex = _currentTrackIndex
+                _activationKey = listBoxBookmarks.Text
                 Dim all As Boolean
                 If _activationKey.Substring(0, 3) = Space(1) + StringDecoder.GetString(313387388) + Space(1) Then
                     all = True
@@ -296,12 +289,12 @@ ByVal size As Integer) As Integer
                     If all = True Then
                         If _isActivated = True Then
 
-                            ListBoxTracks.Items(_currentTrackIndex) = Space(1) + StringDecoder.GetString(313387388) + Space(1) + TextBoxBeginTime.Text + StringDecoder.GetString(313379635) + TextBoxEndTime.Text + _activationKey
+                            listBoxBookmarks.Items(_currentTrackIndex) = Space(1) + StringDecoder.GetString(313387388) + Space(1) + labelStartPosition.Text + StringDecoder.GetString(313379635) + labelEndPosition.Text + _activationKey
 
                         End If
                     Else
                         If _isActivated = True Then
-                            ListBoxTracks.Items(_currentTrackIndex) = Space(3) + TextBoxBeginTime.Text + StringDecoder.GetString(313379635) + TextBoxEndTime.Text + _activationKey
+                            listBoxBookmarks.Items(_currentTrackIndex) = Space(3) + labelStartPosition.Text + StringDecoder.GetString(313379635) + labelEndPosition.Text + _activationKey
 
                         End If
 
@@ -309,12 +302,12 @@ ByVal size As Integer) As Integer
                 Else
                     If all = True Then
                         If _isActivated = True Then
-                            ListBoxTracks.Items(_currentTrackIndex) = Space(1) + StringDecoder.GetString(313387388) + Space(1) + TextBoxBeginTime.Text + StringDecoder.GetString(313379635) + TextBoxEndTime.Text
+                            listBoxBookmarks.Items(_currentTrackIndex) = Space(1) + StringDecoder.GetString(313387388) + Space(1) + labelStartPosition.Text + StringDecoder.GetString(313379635) + labelEndPosition.Text
 
                         End If
                     Else
                         If _isActivated = True Then
-                            ListBoxTracks.Items(_currentTrackIndex) = Space(3) + TextBoxBeginTime.Text + StringDecoder.GetString(313379635) + TextBoxEndTime.Text
+                            listBoxBookmarks.Items(_currentTrackIndex) = Space(3) + labelStartPosition.Text + StringDecoder.GetString(313379635) + labelEndPosition.Text
 
                         End If
 
@@ -353,7 +346,7 @@ ByVal size As Integer) As Integer
 
     End Sub
     Private Sub OnOptionsClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        Form5.ShowDialog()
+        FormUpdate.ShowDialog()
     End Sub
     Private Sub OnOpenFirstLinkClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
         System.Diagnostics.Process.Start(GlobalState.ArchivePath)
@@ -363,7 +356,7 @@ ByVal size As Integer) As Integer
         System.Diagnostics.Process.Start(GlobalState.HelpPath)
     End Sub
     Private Sub OnAboutClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        Form12.ShowDialog()
+        FormDeactivate.ShowDialog()
     End Sub
 
     Private Sub OnOpenThirdLinkClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
@@ -379,17 +372,17 @@ ByVal size As Integer) As Integer
         ' set before Show.
         GlobalState.IsEnabled = False
         ' Show is non-modal, so this handler returns while Form8 stays open.
-        Form8.Show()
+        FormActivate.Show()
 
     End Sub
     Private Sub OnHelpClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
 
-        Form10.Show()
+        FormDownloadDictationMaterial.Show()
     End Sub
     Private Sub OnActivateClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
 
         GlobalState.IsEnabled = True
-        Form8.Show()
+        FormActivate.Show()
     End Sub
     Private Sub OnOpenFourthLinkClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
         System.Diagnostics.Process.Start(GlobalState.IconPath)
@@ -399,78 +392,78 @@ ByVal size As Integer) As Integer
     ''' next nudge captures the player position again.
     ''' </summary>
     Private Sub ApplyLabelTexts()
-        ToolStripMenuItemFile.Text = CodeTable.Labels(CodeTable.Code34)
-        GetFirstSeparator.Text = CodeTable.Labels(CodeTable.Code49)
-        GetSecondSeparator.Text = CodeTable.Labels(CodeTable.Code29)
-        ToolStripMenuItemTools.Text = CodeTable.Labels(CodeTable.Code40)
-        GetOpenMenuItem.Text = CodeTable.Labels(CodeTable.Code32) + StringDecoder.GetString(313378002)
-        GetExitMenuItem.Text = CodeTable.Labels(CodeTable.Code55) + StringDecoder.GetString(313378002)
-        GetSaveMenuItem.Text = CodeTable.Labels(CodeTable.Code48)
-        GetThirdSeparator.Text = CodeTable.Labels(CodeTable.Code37)
-        GetFourthSeparator.Text = CodeTable.Labels(CodeTable.Code38)
-        ToolStripMenuItemView.Text = CodeTable.Labels(CodeTable.Code35)
-        GetLanguageMenuItem.Text = CodeTable.Labels(CodeTable.Code12)
-        ToolStripMenuItemOptions.Text = CodeTable.Labels(CodeTable.Code80)
-        GetMessageLabel.Text = CodeTable.Labels(CodeTable.Code68)
-        ToolStripMenuItemSupport.Text = CodeTable.Labels(CodeTable.Code26)
-        GetSupportLink.Text = CodeTable.Labels(CodeTable.Code26)
-        ToolTip1.SetToolTip(GetSupportLink, CodeTable.Labels(CodeTable.Code20))
-        GetRegisterMenuItem.Text = CodeTable.Labels(CodeTable.Code9)
-        GetActivateMenuItem.Text = CodeTable.Labels(CodeTable.Code51)
-        GetDeactivateMenuItem.Text = CodeTable.Labels(CodeTable.Code10)
-        GetExportMenuItem.Text = CodeTable.Labels(CodeTable.Code36)
-        GetWebsiteMenuItem.Text = GlobalState.Edition
-        CheckBoxLoop.Text = StringDecoder.GetString(313387013) + CodeTable.Labels(CodeTable.Code61)
-        ToolTip1.SetToolTip(CheckBoxLoop, CodeTable.Labels(CodeTable.Code18))
-        CheckBoxRepeat.Text = StringDecoder.GetString(313387058) + CodeTable.Labels(CodeTable.Code28)
-        ToolTip1.SetToolTip(CheckBoxRepeat, CodeTable.Labels(CodeTable.Code19))
-        LabelSourceText.Text = StringDecoder.GetString(313387335) + CodeTable.Labels(CodeTable.Code52)
-        ToolTip1.SetToolTip(PictureBoxPlayer, CodeTable.Labels(CodeTable.Code53) + StringDecoder.GetString(313378671) + CodeTable.Labels(CodeTable.Code2))
-        CheckBoxTwoLines.Text = StringDecoder.GetString(313378570) + CodeTable.Labels(CodeTable.Code3)
-        ToolTip1.SetToolTip(CheckBoxTwoLines, CodeTable.Labels(CodeTable.Code5))
-        CheckBoxTip.Text = StringDecoder.GetString(313378601) + CodeTable.Labels(CodeTable.Code16)
-        ToolTip1.SetToolTip(CheckBoxTip, CodeTable.Labels(CodeTable.Code16))
-        ToolTip1.SetToolTip(ListBoxTracks, CodeTable.Labels(CodeTable.Code24))
-        ToolTip1.SetToolTip(ListBoxHistory, CodeTable.Labels(CodeTable.Code44))
-        ToolTip1.SetToolTip(PictureBoxForward, CodeTable.Labels(CodeTable.Code45))
-        ToolTip1.SetToolTip(PictureBoxSide, CodeTable.Labels(CodeTable.Code42))
-        ToolTip1.SetToolTip(PictureBoxBack, CodeTable.Labels(CodeTable.Code43))
-        TextBoxBeginTime.Text = CodeTable.Labels(CodeTable.Code59)
-        TextBoxEndTime.Text = CodeTable.Labels(CodeTable.Code27)
-        ButtonAdd.Text = CodeTable.Labels(CodeTable.Code7)
-        GetPlayButton.Text = CodeTable.Labels(CodeTable.Code52)
-        GetHeaderLabel.Text = CodeTable.Labels(CodeTable.Code15)
-        LabelHint.Text = CodeTable.Labels(CodeTable.Code4)
-        GetLogMenuItem.Text = CodeTable.Labels(CodeTable.Code62)
-        LabelInfo.Text = CodeTable.Labels(CodeTable.Code25)
-        GetVersionLabel.Text = CodeTable.Labels(CodeTable.Code40)
-        GetNoticeLabel.Text = CodeTable.Labels(CodeTable.Code31)
-        CheckBoxAutoPlay.Text = StringDecoder.GetString(313387055) + CodeTable.Labels(CodeTable.Code39)
-        ToolTip1.SetToolTip(CheckBoxAutoPlay, CodeTable.Labels(CodeTable.Code41))
-        CheckBoxAutoNext.Text = StringDecoder.GetString(313387058) + CodeTable.Labels(CodeTable.Code30)
-        ToolTip1.SetToolTip(CheckBoxAutoNext, CodeTable.Labels(CodeTable.Code31))
-        GetStatusLabel.Text = CodeTable.Labels(CodeTable.Code63)
-        ToolTip1.SetToolTip(TrackBarPosition, CodeTable.Labels(CodeTable.Code14))
+        menuFile.Text = CodeTable.Labels(CodeTable.Code34)
+        menuFileOpenDictationMaterial.Text = CodeTable.Labels(CodeTable.Code49)
+        menuFileImportBookmark.Text = CodeTable.Labels(CodeTable.Code29)
+        menuBookmarkRepeat.Text = CodeTable.Labels(CodeTable.Code40)
+        menuFileOpenDictation.Text = CodeTable.Labels(CodeTable.Code32) + StringDecoder.GetString(313378002)
+        menuFileExit.Text = CodeTable.Labels(CodeTable.Code55) + StringDecoder.GetString(313378002)
+        menuFileSaveDictationAs.Text = CodeTable.Labels(CodeTable.Code48)
+        menuHelp.Text = CodeTable.Labels(CodeTable.Code37)
+        menuHelpOnline.Text = CodeTable.Labels(CodeTable.Code38)
+        menuFileLanguage.Text = CodeTable.Labels(CodeTable.Code35)
+        menuHelpCheckUpdate.Text = CodeTable.Labels(CodeTable.Code12)
+        menuHelpForum.Text = CodeTable.Labels(CodeTable.Code80)
+        menuHelpAppSite.Text = CodeTable.Labels(CodeTable.Code68)
+        menuFileDownloadDictationMaterial.Text = CodeTable.Labels(CodeTable.Code26)
+        linkLabelDownloadDictationMaterial.Text = CodeTable.Labels(CodeTable.Code26)
+        toolTip.SetToolTip(linkLabelDownloadDictationMaterial, CodeTable.Labels(CodeTable.Code20))
+        menuHelpBuyNow.Text = CodeTable.Labels(CodeTable.Code9)
+        menuHelpActivate.Text = CodeTable.Labels(CodeTable.Code51)
+        menuHelpDeactivate.Text = CodeTable.Labels(CodeTable.Code10)
+        menuFileExportBookmarkAs.Text = CodeTable.Labels(CodeTable.Code36)
+        menuCompanyName.Text = GlobalState.Edition
+        buttonStartPosition.Text = StringDecoder.GetString(313387013) + CodeTable.Labels(CodeTable.Code61)
+        toolTip.SetToolTip(buttonStartPosition, CodeTable.Labels(CodeTable.Code18))
+        buttonEndPosition.Text = StringDecoder.GetString(313387058) + CodeTable.Labels(CodeTable.Code28)
+        toolTip.SetToolTip(buttonEndPosition, CodeTable.Labels(CodeTable.Code19))
+        buttonRepeat.Text = StringDecoder.GetString(313387335) + CodeTable.Labels(CodeTable.Code52)
+        toolTip.SetToolTip(comboBoxRepeatTimes, CodeTable.Labels(CodeTable.Code53) + StringDecoder.GetString(313378671) + CodeTable.Labels(CodeTable.Code2))
+        buttonNextClip.Text = StringDecoder.GetString(313378570) + CodeTable.Labels(CodeTable.Code3)
+        toolTip.SetToolTip(buttonNextClip, CodeTable.Labels(CodeTable.Code5))
+        buttonClearAll.Text = StringDecoder.GetString(313378601) + CodeTable.Labels(CodeTable.Code16)
+        toolTip.SetToolTip(buttonClearAll, CodeTable.Labels(CodeTable.Code16))
+        toolTip.SetToolTip(listBoxBookmarks, CodeTable.Labels(CodeTable.Code24))
+        toolTip.SetToolTip(labelShowRepeatTimes, CodeTable.Labels(CodeTable.Code44))
+        toolTip.SetToolTip(buttonStartToRight, CodeTable.Labels(CodeTable.Code45))
+        toolTip.SetToolTip(buttonEndToLeft, CodeTable.Labels(CodeTable.Code42))
+        toolTip.SetToolTip(buttonStartToLeft, CodeTable.Labels(CodeTable.Code43))
+        labelStartPosition.Text = CodeTable.Labels(CodeTable.Code59)
+        labelEndPosition.Text = CodeTable.Labels(CodeTable.Code27)
+        buttonAddBookmark.Text = CodeTable.Labels(CodeTable.Code7)
+        buttonPlay.Text = CodeTable.Labels(CodeTable.Code52)
+        groupBoxBookmark.Text = CodeTable.Labels(CodeTable.Code15)
+        labelDictationMaterial.Text = CodeTable.Labels(CodeTable.Code4)
+        menuBookmarkUp.Text = CodeTable.Labels(CodeTable.Code62)
+        menuBookmarkClear.Text = CodeTable.Labels(CodeTable.Code25)
+        menuHelpAbout.Text = CodeTable.Labels(CodeTable.Code40)
+        labelPlayingTime.Text = CodeTable.Labels(CodeTable.Code31)
+        buttonImportBookmark.Text = StringDecoder.GetString(313387055) + CodeTable.Labels(CodeTable.Code39)
+        toolTip.SetToolTip(buttonImportBookmark, CodeTable.Labels(CodeTable.Code41))
+        buttonExportBookmark.Text = StringDecoder.GetString(313387058) + CodeTable.Labels(CodeTable.Code30)
+        toolTip.SetToolTip(buttonExportBookmark, CodeTable.Labels(CodeTable.Code31))
+        labelVolume.Text = CodeTable.Labels(CodeTable.Code63)
+        toolTip.SetToolTip(labelProgressBack, CodeTable.Labels(CodeTable.Code14))
         LabelSpeed.Text = CodeTable.Labels(CodeTable.Code58)
-        ToolTip1.SetToolTip(TrackBarSpeed, CodeTable.Labels(CodeTable.Code13))
-        ToolStripButtonPrevious.ToolTipText = CodeTable.Labels(CodeTable.Code50)
-        ToolStripButtonNext.ToolTipText = CodeTable.Labels(CodeTable.Code60)
-        ToolTip1.SetToolTip(TrackBarSpeed, CodeTable.Labels(CodeTable.Code13))
-        CheckBoxShuffle.Text = StringDecoder.GetString(313387044) + CodeTable.Labels(CodeTable.Code47)
-        ToolTip1.SetToolTip(CheckBoxShuffle, CodeTable.Labels(CodeTable.Code48))
-        CheckBoxMute.Text = StringDecoder.GetString(313387089) + CodeTable.Labels(CodeTable.Code54)
-        ToolTip1.SetToolTip(CheckBoxMute, CodeTable.Labels(CodeTable.Code56))
-        ToolTip1.SetToolTip(GetTitleLabel, CodeTable.Labels(CodeTable.Code57))
+        toolTip.SetToolTip(numericUpDownPlayingSpeed, CodeTable.Labels(CodeTable.Code13))
+        buttonPlay.ToolTipText = CodeTable.Labels(CodeTable.Code50)
+        buttonStop.ToolTipText = CodeTable.Labels(CodeTable.Code60)
+        toolTip.SetToolTip(numericUpDownPlayingSpeed, CodeTable.Labels(CodeTable.Code13))
+        buttonOpenDictation.Text = StringDecoder.GetString(313387044) + CodeTable.Labels(CodeTable.Code47)
+        toolTip.SetToolTip(buttonOpenDictation, CodeTable.Labels(CodeTable.Code48))
+        buttonSaveDictation.Text = StringDecoder.GetString(313387089) + CodeTable.Labels(CodeTable.Code54)
+        toolTip.SetToolTip(buttonSaveDictation, CodeTable.Labels(CodeTable.Code56))
+        toolTip.SetToolTip(labelTextBoxDictationVisible, CodeTable.Labels(CodeTable.Code57))
         ' The notes box gets the default text only if it is empty or still equal to the last
         ' default. This lets a language switch replace the old default without overwriting notes
         ' the user typed.
-        If TextBoxNotes.Text.Length = 0 Then
-            TextBoxNotes.Text = CodeTable.Labels(CodeTable.Code64) + StringDecoder.GetString(313387086) + CodeTable.Labels(CodeTable.Code65)
-            _lastDefaultText = TextBoxNotes.Text.Trim()
+        If textBoxDictation.Text.Length = 0 Then
+            textBoxDictation.Text = CodeTable.Labels(CodeTable.Code64) + StringDecoder.GetString(313387086) + CodeTable.Labels(CodeTable.Code65)
+            _lastDefaultText = textBoxDictation.Text.Trim()
         End If
-        If TextBoxNotes.Text.Trim() = _lastDefaultText Then
-            TextBoxNotes.Text = CodeTable.Labels(CodeTable.Code64) + StringDecoder.GetString(313387086) + CodeTable.Labels(CodeTable.Code65)
-            _lastDefaultText = TextBoxNotes.Text.Trim()
+        If textBoxDictation.Text.Trim() = _lastDefaultText Then
+            textBoxDictation.Text = CodeTable.Labels(CodeTable.Code64) + StringDecoder.GetString(313387086) + CodeTable.Labels(CodeTable.Code65)
+            _lastDefaultText = textBoxDictation.Text.Trim()
         End If
     End Sub
     ''' <summary>
@@ -546,16 +539,16 @@ ByVal size As Integer) As Integer
     ''' and no tail. Duplicate rows are not checked.
     ''' </summary>
     Private Sub OnAddEntryClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        If Not IsNumeric(TextBoxBeginTime.Text.Substring(0, 1)) Or Not IsNumeric(TextBoxEndTime.Text.Substring(0, 1)) Then
+        If Not IsNumeric(labelStartPosition.Text.Substring(0, 1)) Or Not IsNumeric(labelEndPosition.Text.Substring(0, 1)) Then
             Exit Sub
         End If
 
-        ListBoxTracks.Items.Add(Space(3) + TextBoxBeginTime.Text + StringDecoder.GetString(313379635) + TextBoxEndTime.Text)
+        listBoxBookmarks.Items.Add(Space(3) + labelStartPosition.Text + StringDecoder.GetString(313379635) + labelEndPosition.Text)
 
     End Sub
 
     Private Sub OnListBoxClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
         ' Passes the list itself as the sender, with empty event data.
-        PlaySelectedTrack(ListBoxTracks, New System.EventArgs())
+        PlaySelectedTrack(listBoxBookmarks, New System.EventArgs())
     End Sub
 End Class

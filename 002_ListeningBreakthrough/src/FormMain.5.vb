@@ -3,53 +3,52 @@ Imports System.Security.Cryptography
 Partial Public Class FormMain
     Inherits Form
 
-    Private Declare Function GetModuleFileNameExA2 Lib "psapi" Alias "GetModuleFileNameExA" (ByVal hProcess As Integer, ByVal hModule As Integer, ByVal ModuleName As String, ByVal nSize As Integer) As Integer
     Private Sub ConfirmDeleteTrack(sender As Object, e As EventArgs)
         Dim ListItem_RemoveIndex As Integer
         Dim RemoveString(4) As String
         RemoveString(0) = CodeTable.Labels(CodeTable.Code21)
         RemoveString(1) = StringDecoder.GetString(313380643)
-        RemoveString(2) = GetSongListBox().Text
+        RemoveString(2) = listBoxBookmarks.Text
         RemoveString(3) = StringDecoder.GetString(313387077)
         RemoveString(4) = Space(100)
         If MessageBox.Show(String.Concat(RemoveString), GlobalState.Banner, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
-            ListItem_RemoveIndex = GetSongListBox().SelectedIndex
-            GetSongListBox().Items.RemoveAt(ListItem_RemoveIndex)
+            ListItem_RemoveIndex = listBoxBookmarks.SelectedIndex
+            listBoxBookmarks.Items.RemoveAt(ListItem_RemoveIndex)
             ' Removing the playing item, or emptying the list, clears the current index to -1. In
             ' that case the shift below cannot apply, because the removed index is never below -1.
-            If GetSongListBox().Items.Count = 0 Or ListItem_RemoveIndex = _currentTrackIndex Then
+            If listBoxBookmarks.Items.Count = 0 Or ListItem_RemoveIndex = _currentTrackIndex Then
                 _currentTrackIndex = -1
-                GetSongListBox().SelectedIndex = (-1)
+                listBoxBookmarks.SelectedIndex = (-1)
             End If
             ' Items above the playing one move up by one. For example, if track 5 is current and
             ' item 2 is removed, track 5 is now at index 4.
             If ListItem_RemoveIndex < _currentTrackIndex Then
                 _currentTrackIndex = _currentTrackIndex - 1
-                GetSongListBox().SelectedIndex = _currentTrackIndex
+                listBoxBookmarks.SelectedIndex = _currentTrackIndex
             End If
         End If
     End Sub
     Private Sub OnLoadButtonClick(sender As Object, e As EventArgs)
-        OnLoadPlaylistClick(GetSongButton(), New System.EventArgs)
+        OnLoadPlaylistClick(buttonImportBookmark, New System.EventArgs)
     End Sub
     Private Sub OnSaveButtonClick(sender As Object, e As EventArgs)
-        OnSavePlaylistAsClick(GetOpenMenuItem(), New System.EventArgs)
+        OnSavePlaylistAsClick(menuFileOpenDictation, New System.EventArgs)
     End Sub
     Private Sub ConfirmClearPlaylist(sender As Object, e As EventArgs)
-        If GetSongListBox().Items.Count <= 0 Then Exit Sub
+        If listBoxBookmarks.Items.Count <= 0 Then Exit Sub
         If MessageBox.Show(CodeTable.Labels(CodeTable.Code6), GlobalState.Banner, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
-            GetSongListBox().Items.Clear()
+            listBoxBookmarks.Items.Clear()
         End If
     End Sub
     Private Sub OnOptionsClick2(sender As Object, e As EventArgs)
-        ReadMeForm.ShowDialog()
+        FormAddNote.ShowDialog()
     End Sub
     Private Sub PlaySelectedTrack(sender As Object, e As EventArgs)
         If File.Exists(GlobalState.Separator) = False Then Exit Sub
-        If GetSongListBox().Items.Count = 0 Then Exit Sub
-        If GetSongListBox().SelectedIndex < 0 Then Exit Sub
+        If listBoxBookmarks.Items.Count = 0 Then Exit Sub
+        If listBoxBookmarks.SelectedIndex < 0 Then Exit Sub
         Dim song_searchue As String
-        song_searchue = GetSongListBox().Text
+        song_searchue = listBoxBookmarks.Text
         ' Every list item carries a 3-character marker prefix, followed by a fixed 21-character
         ' field holding the start and end times. An item shorter than 24 characters throws here.
         song_searchue = song_searchue.Substring(3, 21)
@@ -61,79 +60,79 @@ Partial Public Class FormMain
         mystrString = song_searchue.Substring(0, mysepoint)
         mystrString2 = song_searchue.Substring(mysepoint + 1)
         GlobalState.TimeoutSeconds = Convert.ToDouble(ParseTime(mystrString))
-        GetTimeLabel_Time1().Text = mystrString
+        labelStartPosition.Text = mystrString
         GlobalState.DelaySeconds = Convert.ToDouble(ParseTime(mystrString2))
-        GetTimeLabel_Time2().Text = mystrString2
-        GetLableDragTime().Text = StringDecoder.GetString(313387335) + CodeTable.Labels(CodeTable.Code11)
-        GetLableDragTime().BackColor = Color.Blue
-        GetLableDragTime().ForeColor = Color.Yellow
-        GetMediaPlayer().Ctlcontrols.currentPosition = GlobalState.TimeoutSeconds
-        _currentTrackIndex = GetSongListBox().SelectedIndex
+        labelEndPosition.Text = mystrString2
+        buttonRepeat.Text = StringDecoder.GetString(313387335) + CodeTable.Labels(CodeTable.Code11)
+        buttonRepeat.BackColor = Color.Blue
+        buttonRepeat.ForeColor = Color.Yellow
+        axWindowsMediaPlayer.Ctlcontrols.currentPosition = GlobalState.TimeoutSeconds
+        _currentTrackIndex = listBoxBookmarks.SelectedIndex
         Dim jiaru As Integer
         ' Every item's prefix is reset to three spaces, and then only the playing item gets the
         ' marker. Other code strips exactly 3 characters with Substring(3), so the prefix must
         ' stay 3 characters long.
-        For jiaru = 0 To GetSongListBox().Items.Count - 1
-            GetSongListBox().Items(jiaru) = Space(3) + GetSongListBox().Items(jiaru).ToString.Substring(3)
+        For jiaru = 0 To listBoxBookmarks.Items.Count - 1
+            listBoxBookmarks.Items(jiaru) = Space(3) + listBoxBookmarks.Items(jiaru).ToString.Substring(3)
         Next
-        GetSongListBox().SelectedIndex = _currentTrackIndex
-        GetSongListBox().Items(_currentTrackIndex) = Space(1) + StringDecoder.GetString(313387388) + Space(1) + GetSongListBox().Items(_currentTrackIndex).ToString.Substring(3)
+        listBoxBookmarks.SelectedIndex = _currentTrackIndex
+        listBoxBookmarks.Items(_currentTrackIndex) = Space(1) + StringDecoder.GetString(313387388) + Space(1) + listBoxBookmarks.Items(_currentTrackIndex).ToString.Substring(3)
         _isActivated = True
         ToPlay(GlobalState.Separator)
         ' The start position is set again after ToPlay, so the segment start still holds once that
         ' call has run.
-        GetMediaPlayer().Ctlcontrols.currentPosition = GlobalState.TimeoutSeconds
+        axWindowsMediaPlayer.Ctlcontrols.currentPosition = GlobalState.TimeoutSeconds
         ResetElapsedSeconds()
-        GetSongPictureBox().Enabled = True
+        timerRepeat.Enabled = True
     End Sub
     Private Sub OnPlaylistMouseUp(sender As Object, e As MouseEventArgs)
         If e.Button = System.Windows.Forms.MouseButtons.Right Then
-            If GetSongListBox().SelectedIndex < 0 Then
-                GetSongListBoxMenuItemRemove().Enabled = False
-                GetSongListBoxMenuItemSave().Enabled = False
-                GetLogMenuItem().Enabled = False
-                GetSongListBoxMenuItemDown().Enabled = False
+            If listBoxBookmarks.SelectedIndex < 0 Then
+                menuBookmarkRepeat.Enabled = False
+                menuBookmarkExport.Enabled = False
+                menuBookmarkUp.Enabled = False
+                menuBookmarkDown.Enabled = False
             Else
-                GetSongListBoxMenuItemRemove().Enabled = True
-                GetSongListBoxMenuItemSave().Enabled = True
-                If GetSongListBox().SelectedIndex = 0 Then
-                    GetLogMenuItem().Enabled = True
+                menuBookmarkRepeat.Enabled = True
+                menuBookmarkExport.Enabled = True
+                If listBoxBookmarks.SelectedIndex = 0 Then
+                    menuBookmarkUp.Enabled = True
                 End If
-                If GetSongListBox().SelectedIndex <= 0 Then
-                    GetLogMenuItem().Enabled = False
+                If listBoxBookmarks.SelectedIndex <= 0 Then
+                    menuBookmarkUp.Enabled = False
                 Else
-                    GetLogMenuItem().Enabled = True
+                    menuBookmarkUp.Enabled = True
                 End If
-                If GetSongListBox().SelectedIndex + 1 = GetSongListBox().Items.Count Then
-                    GetSongListBoxMenuItemDown().Enabled = False
+                If listBoxBookmarks.SelectedIndex + 1 = listBoxBookmarks.Items.Count Then
+                    menuBookmarkDown.Enabled = False
                 Else
-                    GetSongListBoxMenuItemDown().Enabled = True
+                    menuBookmarkDown.Enabled = True
                 End If
             End If
-            If GetSongListBox().Items.Count < 1 Then
-                GetSongChangeNameMenuItem().Enabled = False
+            If listBoxBookmarks.Items.Count < 1 Then
+                menuBookmarkAddNote.Enabled = False
             Else
-                GetSongChangeNameMenuItem().Enabled = True
+                menuBookmarkAddNote.Enabled = True
                 ' The selected index and text are recorded for the rename item. The index is -1
                 ' when the list has items but none is selected.
-                GlobalState.RetryCount = GetSongListBox().SelectedIndex
-                GlobalState.Skin = GetSongListBox().Text
+                GlobalState.RetryCount = listBoxBookmarks.SelectedIndex
+                GlobalState.Skin = listBoxBookmarks.Text
             End If
         End If
     End Sub
     Private Sub ResetElapsedSeconds()
         ' The elapsed counter restarts at 1, not 0.
         _elapsedSeconds = 1
-        GetEditMusicFrontDirectoryBox().Text = _elapsedSeconds.ToString
+        labelShowRepeatTimes.Text = _elapsedSeconds.ToString
     End Sub
     Private Sub OnStopClick(sender As Object, e As EventArgs)
         ' A play button Tag of 2 marks the playing state. Stopping sets it back to 1 and returns
         ' the bar to the panel's left edge.
-        If GetPlayButton().Tag = 2 Then
+        If buttonPlay.Tag = 2 Then
             _pendingTrack = StringDecoder.GetString(313382550)
-            GetMediaPlayer().Ctlcontrols.stop()
-            GetPlayButton().Tag = 1
-            GetSongProgressBar().Left = GetSongPanelBox().Left
+            axWindowsMediaPlayer.Ctlcontrols.stop()
+            buttonPlay.Tag = 1
+            labelProgressTop.Left = labelProgressBack.Left
         End If
     End Sub
     Private Sub OnSliderMouseMove(sender As Object, e As MouseEventArgs)
@@ -141,14 +140,14 @@ Partial Public Class FormMain
             Dim delta As Integer = _endPoint.X - e.X
             ' The bar moves only while its left edge is inside the panel, and it is then clamped
             ' back to the range from panel.Left to panel.Left + Width.
-            If GetSongProgressBar().Left >= GetSongPanelBox().Left And GetSongProgressBar().Left <= GetSongPanelBox().Left + GetSongPanelBox().Width Then
-                GetSongProgressBar().Location = New Point(GetSongProgressBar().Location.X - delta, GetSongProgressBar().Location.Y)
+            If labelProgressTop.Left >= labelProgressBack.Left And labelProgressTop.Left <= labelProgressBack.Left + labelProgressBack.Width Then
+                labelProgressTop.Location = New Point(labelProgressTop.Location.X - delta, labelProgressTop.Location.Y)
             End If
-            If GetSongProgressBar().Left < GetSongPanelBox().Left Then
-                GetSongProgressBar().Left = GetSongPanelBox().Left
+            If labelProgressTop.Left < labelProgressBack.Left Then
+                labelProgressTop.Left = labelProgressBack.Left
             End If
-            If GetSongProgressBar().Left > GetSongPanelBox().Left + GetSongPanelBox().Width Then
-                GetSongProgressBar().Left = GetSongPanelBox().Left + GetSongPanelBox().Width
+            If labelProgressTop.Left > labelProgressBack.Left + labelProgressBack.Width Then
+                labelProgressTop.Left = labelProgressBack.Left + labelProgressBack.Width
             End If
         End If
     End Sub
@@ -158,29 +157,29 @@ Partial Public Class FormMain
         ' This maps the slider offset linearly onto the media duration. For example, with a
         ' 400-pixel panel, the bar 100 pixels in, and a 200-second track, the position becomes 50
         ' seconds. Errors, such as having no current media, are ignored.
-        GetMediaPlayer().Ctlcontrols.currentPosition = GetMediaPlayer().currentMedia.duration * (GetSongProgressBar().Left - GetSongPanelBox().Left) / GetSongPanelBox().Width
+        axWindowsMediaPlayer.Ctlcontrols.currentPosition = axWindowsMediaPlayer.currentMedia.duration * (labelProgressTop.Left - labelProgressBack.Left) / labelProgressBack.Width
     End Sub
     Private Sub OnSliderMouseDown(sender As Object, e As MouseEventArgs)
         On Error GoTo 100
-        If GetMediaPlayer().currentMedia.duration > 0 Then
+        If axWindowsMediaPlayer.currentMedia.duration > 0 Then
             ' The bar jumps to the click point, which is offset by the panel's left edge because
             ' e.X is relative to the control.
-            GetSongProgressBar().Left = e.X + GetSongPanelBox().Left
+            labelProgressTop.Left = e.X + labelProgressBack.Left
         End If
 100:
     End Sub
     Private Sub OnSliderSeek(sender As Object, e As MouseEventArgs)
         On Error Resume Next
-        GetMediaPlayer().Ctlcontrols.currentPosition = GetMediaPlayer().currentMedia.duration * (GetSongProgressBar().Left - GetSongPanelBox().Left) / GetSongPanelBox().Width
+        axWindowsMediaPlayer.Ctlcontrols.currentPosition = axWindowsMediaPlayer.currentMedia.duration * (labelProgressTop.Left - labelProgressBack.Left) / labelProgressBack.Width
     End Sub
     Private Sub OnPositionTimerTick(sender As Object, e As EventArgs)
         ' The position is rounded to whole seconds before formatting, so FormatTime never receives
         ' a fraction.
-        GetNoticeLabel().Text = FormatTime(CDbl(CLng(GetMediaPlayer().Ctlcontrols.currentPosition)))
-        If GetMediaPlayer().currentMedia.duration > 0 Then
+        labelPlayingTime.Text = FormatTime(CDbl(CLng(axWindowsMediaPlayer.Ctlcontrols.currentPosition)))
+        If axWindowsMediaPlayer.currentMedia.duration > 0 Then
             ' This is the inverse of the seek formula. The duration > 0 guard avoids dividing by
             ' zero before media length is known.
-            GetSongProgressBar().Left = GetSongPanelBox().Left + CInt(GetSongPanelBox().Width * GetMediaPlayer().Ctlcontrols.currentPosition / GetMediaPlayer().currentMedia.duration)
+            labelProgressTop.Left = labelProgressBack.Left + CInt(labelProgressBack.Width * axWindowsMediaPlayer.Ctlcontrols.currentPosition / axWindowsMediaPlayer.currentMedia.duration)
         End If
     End Sub
     Private Function FormatTime(e As Double) As String
@@ -228,18 +227,18 @@ Partial Public Class FormMain
         Return time_str
     End Function
     Private Sub OnPlayPauseClick(sender As Object, e As EventArgs)
-        Select Case GetMediaPlayer().playState
+        Select Case axWindowsMediaPlayer.playState
             Case WMPLib.WMPPlayState.wmppsPlaying 'E.G.播放状态
-                GetMediaPlayer().Ctlcontrols.pause()
+                axWindowsMediaPlayer.Ctlcontrols.pause()
             ' Any other play state, such as buffering or ended, leaves the click with no effect.
             Case WMPLib.WMPPlayState.wmppsStopped, WMPLib.WMPPlayState.wmppsPaused
-                GetMediaPlayer().Ctlcontrols.play()
+                axWindowsMediaPlayer.Ctlcontrols.play()
         End Select
     End Sub
     Private Sub OnRateChanged(sender As Object, e As EventArgs)
         ' The speed rate is 1 + value/10, so a value of 5 gives 1.5x, -5 gives 0.5x, and -10 gives
         ' 0.
-        GetMediaPlayer().settings.rate = Convert.ToDouble(1 + GetSongSlowUpDown().Value / 10)
+        axWindowsMediaPlayer.settings.rate = Convert.ToDouble(1 + numericUpDownPlayingSpeed.Value / 10)
     End Sub
     Private Sub OnLoadPlaylistClick(sender As Object, e As EventArgs)
         LoadPlaylistFromFile()
@@ -276,7 +275,7 @@ Partial Public Class FormMain
         ' New tracks are appended to the existing list and do not replace it. The 3-space prefix
         ' matches the Substring(3) strip used when saving.
         For RowStop = 1 To LinearRead - 1
-            GetSongListBox().Items.Add(Space(3) + Myarray(RowStop))
+            listBoxBookmarks.Items.Add(Space(3) + Myarray(RowStop))
         Next RowStop
     End Sub
     Private Sub OnSavePlaylistAsClick(sender As Object, e As EventArgs)
@@ -292,7 +291,7 @@ Partial Public Class FormMain
         OpenLyricDialog.Title = GlobalState.Notice
         If OpenLyricDialog.ShowDialog() = Windows.Forms.DialogResult.OK Then
             GlobalState.Suffix = OpenLyricDialog.FileName
-            GetLyricDirectoryBox().Text = IO.File.ReadAllText(OpenLyricDialog.FileName, System.Text.Encoding.Unicode)
+            textBoxDictation.Text = IO.File.ReadAllText(OpenLyricDialog.FileName, System.Text.Encoding.Unicode)
         End If
         OpenLyricDialog = Nothing
     End Sub
@@ -308,7 +307,7 @@ Partial Public Class FormMain
             GlobalState.Suffix = WriteAsFileDialogSaveFlie.FileName
             ' The text is trimmed and written as UTF-16, which is the same encoding OpenLyricsFile
             ' reads.
-            IO.File.WriteAllText(WriteAsFileDialogSaveFlie.FileName, GetLyricDirectoryBox().Text.Trim, System.Text.Encoding.Unicode)
+            IO.File.WriteAllText(WriteAsFileDialogSaveFlie.FileName, textBoxDictation.Text.Trim, System.Text.Encoding.Unicode)
         End If
         WriteAsFileDialogSaveFlie = Nothing
     End Sub
@@ -351,8 +350,8 @@ ERRORHAPPEND:
         OpenLyricsFile()
     End Sub
     Private Sub OnSaveLyricsAutoClick(sender As Object, e As EventArgs)
-        If GetLyricDirectoryBox().Text.Trim.Length = 0 Then Exit Sub
-        If (File.Exists(GlobalState.Suffix) = True) And (GetLyricListNameBox().Text.Length > 0) Then
+        If textBoxDictation.Text.Trim.Length = 0 Then Exit Sub
+        If (File.Exists(GlobalState.Suffix) = True) And (labelDictationMaterial.Text.Length > 0) Then
             Dim str1Path, str2Path As String
             str1Path = String.Empty
             str2Path = String.Empty
@@ -366,10 +365,10 @@ ERRORHAPPEND:
                     Exit For
                 End If
             Next LinearRead
-            LinearRead = GetLyricListNameBox().Text.Length - 1
-            For LinearRead = GetLyricListNameBox().Text.Length - 1 To 1 Step -1
-                If GetLyricListNameBox().Text.Substring(LinearRead, 1) = StringDecoder.GetString(313378671) Then
-                    str2Path = GetLyricListNameBox().Text.Substring(0, LinearRead)
+            LinearRead = labelDictationMaterial.Text.Length - 1
+            For LinearRead = labelDictationMaterial.Text.Length - 1 To 1 Step -1
+                If labelDictationMaterial.Text.Substring(LinearRead, 1) = StringDecoder.GetString(313378671) Then
+                    str2Path = labelDictationMaterial.Text.Substring(0, LinearRead)
                     Exit For
                 End If
             Next LinearRead
@@ -383,26 +382,26 @@ ERRORHAPPEND:
         End If
     End Sub
     Private Sub SaveLyricsCopy()
-        If GetLyricDirectoryBox().Text.Trim.Length = 0 Then Exit Sub
+        If textBoxDictation.Text.Trim.Length = 0 Then Exit Sub
         Dim LinearRead As Integer
         Dim FileString As String = String.Empty
         LinearRead = 1
-        For LinearRead = GetLyricListNameBox().Text.Length - 1 To 1 Step -1
-            If GetLyricListNameBox().Text.Substring(LinearRead, 1) = StringDecoder.GetString(313378671) Then
-                FileString = GetLyricListNameBox().Text.Substring(0, LinearRead)
+        For LinearRead = labelDictationMaterial.Text.Length - 1 To 1 Step -1
+            If labelDictationMaterial.Text.Substring(LinearRead, 1) = StringDecoder.GetString(313378671) Then
+                FileString = labelDictationMaterial.Text.Substring(0, LinearRead)
                 Exit For
             End If
         Next LinearRead
         ' The copy goes into the directory part of the name box, with a fixed file name appended.
         FileString = FileString + StringDecoder.GetString(313387990)
-        File.WriteAllText(FileString, GetLyricDirectoryBox().Text.Trim, System.Text.Encoding.Unicode)
+        File.WriteAllText(FileString, textBoxDictation.Text.Trim, System.Text.Encoding.Unicode)
     End Sub
     Private Sub OnLoadPlaylistShortcutClick(sender As Object, e As EventArgs)
         LoadPlaylistFromFile()
     End Sub
     Private Sub OnSavePlaylistClick(sender As Object, e As EventArgs)
-        If GetSongListBox().Items.Count <= 0 Then Exit Sub
-        If (File.Exists(GlobalState.Prefix) = True) And (GetLyricListNameBox().Text.Length > 0) Then
+        If listBoxBookmarks.Items.Count <= 0 Then Exit Sub
+        If (File.Exists(GlobalState.Prefix) = True) And (labelDictationMaterial.Text.Length > 0) Then
             Dim str1Path, str2Path As String
             str1Path = String.Empty
             str2Path = String.Empty
@@ -417,10 +416,10 @@ ERRORHAPPEND:
                     Exit For
                 End If
             Next LinearRead
-            LinearRead = GetLyricListNameBox().Text.Length - 1
-            For LinearRead = GetLyricListNameBox().Text.Length - 1 To 1 Step -1
-                If GetLyricListNameBox().Text.Substring(LinearRead, 1) = StringDecoder.GetString(313378671) Then
-                    str2Path = GetLyricListNameBox().Text.Substring(0, LinearRead)
+            LinearRead = labelDictationMaterial.Text.Length - 1
+            For LinearRead = labelDictationMaterial.Text.Length - 1 To 1 Step -1
+                If labelDictationMaterial.Text.Substring(LinearRead, 1) = StringDecoder.GetString(313378671) Then
+                    str2Path = labelDictationMaterial.Text.Substring(0, LinearRead)
                     Exit For
                 End If
             Next LinearRead
@@ -440,8 +439,8 @@ ERRORHAPPEND:
             ' 3-character prefix, so the saved file loads back as the same list.
             mywrite.WriteLine(StringDecoder.GetString(313387372))
             Dim mystringi As Integer
-            For mystringi = 0 To GetSongListBox().Items.Count - 1
-                mywrite.WriteLine(GetSongListBox().Items(mystringi).ToString.Substring(3))
+            For mystringi = 0 To listBoxBookmarks.Items.Count - 1
+                mywrite.WriteLine(listBoxBookmarks.Items(mystringi).ToString.Substring(3))
             Next
             mywrite.Close()
         Finally
@@ -451,7 +450,7 @@ ERRORHAPPEND:
         End Try
     End Sub
     Private Sub SavePlaylistAs()
-        If GetSongListBox().Items.Count = 0 Then Exit Sub
+        If listBoxBookmarks.Items.Count = 0 Then Exit Sub
         Dim mystringi As Integer
         Dim WriteAsBOSaveFileDialogSaveFile As New SaveFileDialog()
         WriteAsBOSaveFileDialogSaveFile.FileName = _defaultFileName
@@ -461,8 +460,8 @@ ERRORHAPPEND:
             Dim mywrite As StreamWriter = New StreamWriter(WriteAsBOSaveFileDialogSaveFile.FileName)
             Try
                 mywrite.WriteLine(StringDecoder.GetString(313387372))
-                For mystringi = 0 To GetSongListBox().Items.Count - 1
-                    mywrite.WriteLine(GetSongListBox().Items(mystringi).ToString.Substring(3))
+                For mystringi = 0 To listBoxBookmarks.Items.Count - 1
+                    mywrite.WriteLine(listBoxBookmarks.Items(mystringi).ToString.Substring(3))
                 Next
                 mywrite.Close()
                 ' Prefix changes to the new file only after every line has been written, so later
@@ -480,50 +479,50 @@ ERRORHAPPEND:
         If _isAdsVisible = False Then Exit Sub
         ' Each step of the control is worth 10 volume units, so a value of 10 gives the player's
         ' full 100.
-        GetMediaPlayer().settings.volume = Convert.ToInt32(GetSongVoiceUpDown().Value * 10)
+        axWindowsMediaPlayer.settings.volume = Convert.ToInt32(numericUpDownVolume.Value * 10)
     End Sub
     Private Sub OnTogglePanelClick(sender As Object, e As EventArgs)
-        If GetLyricDirectoryBox().Visible = True Then
-            GetLyricDirectoryBox().Visible = False
-            GetWriteLinePlayLyricOfTxt().Enabled = False
-            GetFindLinePlayLyricOfTimer().Enabled = False
+        If textBoxDictation.Visible = True Then
+            textBoxDictation.Visible = False
+            buttonSaveDictation.Enabled = False
+            buttonOpenDictation.Enabled = False
             ' _isLoaded mirrors the text box visibility. The lyric timers run only while the box
             ' is shown.
-            _isLoaded = GetLyricDirectoryBox().Visible
-            GetTitleLabel().Text = StringDecoder.GetString(313387971)
-            GetSwitchDirectoryPanel().Height = 32
+            _isLoaded = textBoxDictation.Visible
+            labelTextBoxDictationVisible.Text = StringDecoder.GetString(313387971)
+            panelDictation.Height = 32
             ' The form height shrinks or grows by the text box height, so both branches must use
             ' the same box height.
-            Me.Height = Me.Height - GetLyricDirectoryBox().Height
+            Me.Height = Me.Height - textBoxDictation.Height
         Else
-            GetLyricDirectoryBox().Visible = True
-            GetWriteLinePlayLyricOfTxt().Enabled = True
-            GetFindLinePlayLyricOfTimer().Enabled = True
-            _isLoaded = GetLyricDirectoryBox().Visible
-            GetTitleLabel().Text = StringDecoder.GetString(313384216)
-            GetSwitchDirectoryPanel().Height = 199
-            Me.Height = Me.Height + GetLyricDirectoryBox().Height
+            textBoxDictation.Visible = True
+            buttonSaveDictation.Enabled = True
+            buttonOpenDictation.Enabled = True
+            _isLoaded = textBoxDictation.Visible
+            labelTextBoxDictationVisible.Text = StringDecoder.GetString(313384216)
+            panelDictation.Height = 199
+            Me.Height = Me.Height + textBoxDictation.Height
         End If
     End Sub
     Private Sub OnPlaylistKeyDown(sender As Object, e As KeyEventArgs)
-        If GetSongListBox().Items.Count <= 0 Then Exit Sub
-        If GetSongListBox().SelectedIndex < 0 Then Exit Sub
+        If listBoxBookmarks.Items.Count <= 0 Then Exit Sub
+        If listBoxBookmarks.SelectedIndex < 0 Then Exit Sub
         If e.KeyCode = Keys.Delete Then
-            ConfirmDeleteTrack(GetSongListBoxMenuItemRemove(), New System.EventArgs)
+            ConfirmDeleteTrack(menuBookmarkRepeat, New System.EventArgs)
         End If
     End Sub
     Private Sub OnPathMouseDown(sender As Object, e As MouseEventArgs)
         Dim MyLyriceListName As String
         On Error GoTo err
-        If GetLyricListNameBox().Text.Length = 0 Then Exit Sub
+        If labelDictationMaterial.Text.Length = 0 Then Exit Sub
         If e.Button = System.Windows.Forms.MouseButtons.Right Then
             Dim i As Integer = 0
             ' On a right click, the text up to the last separator is opened through Shell, but
             ' only if that directory exists. Errors are ignored.
-            For i = GetLyricListNameBox().Text.Length - 1 To 0 Step -1
-                MyLyriceListName = GetLyricListNameBox().Text.Substring(i, 1)
+            For i = labelDictationMaterial.Text.Length - 1 To 0 Step -1
+                MyLyriceListName = labelDictationMaterial.Text.Substring(i, 1)
                 If MyLyriceListName = StringDecoder.GetString(313387037) Then
-                    MyLyriceListName = GetLyricListNameBox().Text.Substring(0, i)
+                    MyLyriceListName = labelDictationMaterial.Text.Substring(0, i)
                     Exit For
                 End If
             Next i
@@ -532,29 +531,29 @@ ERRORHAPPEND:
 err:
     End Sub
     Private Sub OnMoveUpClick(sender As Object, e As EventArgs)
-        If GetSongListBox().SelectedIndex <= 0 Then Exit Sub
-        Dim index As Integer = GetSongListBox().SelectedIndex
+        If listBoxBookmarks.SelectedIndex <= 0 Then Exit Sub
+        Dim index As Integer = listBoxBookmarks.SelectedIndex
         ' A copy is inserted above the selected item, and then the original, now shifted to index
         ' + 1, is removed.
-        GetSongListBox().Items.Insert(index - 1, GetSongListBox().Items.Item(index))
-        GetSongListBox().Items.RemoveAt(index + 1)
-        GetSongListBox().SelectedIndex = index - 1
+        listBoxBookmarks.Items.Insert(index - 1, listBoxBookmarks.Items.Item(index))
+        listBoxBookmarks.Items.RemoveAt(index + 1)
+        listBoxBookmarks.SelectedIndex = index - 1
         ' The current index is updated only while the label shows the playing text set in
         ' PlaySelectedTrack.
-        If GetLableDragTime().Text = StringDecoder.GetString(313387335) + CodeTable.Labels(CodeTable.Code11) Then _currentTrackIndex = GetSongListBox().SelectedIndex
+        If buttonRepeat.Text = StringDecoder.GetString(313387335) + CodeTable.Labels(CodeTable.Code11) Then _currentTrackIndex = listBoxBookmarks.SelectedIndex
     End Sub
     Private Sub OnMoveDownClick(sender As Object, e As EventArgs)
         ' When nothing is selected and the list is empty, -1 + 1 equals the count of 0, so the
         ' method exits.
-        If GetSongListBox().SelectedIndex + 1 = GetSongListBox().Items.Count Then Exit Sub
-        Dim index As Integer = GetSongListBox().SelectedIndex + 1
+        If listBoxBookmarks.SelectedIndex + 1 = listBoxBookmarks.Items.Count Then Exit Sub
+        Dim index As Integer = listBoxBookmarks.SelectedIndex + 1
         ' The item below is inserted above the selected one and its old copy, now at index + 1, is
         ' removed. For example, with selection 2, item 3 moves to 2 and the selected item ends at
         ' 3.
-        GetSongListBox().Items.Insert(index - 1, GetSongListBox().Items.Item(index))
-        GetSongListBox().Items.RemoveAt(index + 1)
-        GetSongListBox().SelectedIndex = index
-        If GetLableDragTime().Text = StringDecoder.GetString(313387335) + CodeTable.Labels(CodeTable.Code11) Then _currentTrackIndex = GetSongListBox().SelectedIndex
+        listBoxBookmarks.Items.Insert(index - 1, listBoxBookmarks.Items.Item(index))
+        listBoxBookmarks.Items.RemoveAt(index + 1)
+        listBoxBookmarks.SelectedIndex = index
+        If buttonRepeat.Text = StringDecoder.GetString(313387335) + CodeTable.Labels(CodeTable.Code11) Then _currentTrackIndex = listBoxBookmarks.SelectedIndex
     End Sub
     Private Sub OnLinkLabelClicked(sender As Object, e As LinkLabelLinkClickedEventArgs)
         ShowAboutWindow()

@@ -9,7 +9,6 @@ Imports System.Security.Cryptography
 Partial Public Class FormMain
     Inherits System.Windows.Forms.Form
 
-    Private Declare Function GetModuleFileNameExA2 Lib "psapi" Alias "GetModuleFileNameExA" (ByVal p0 As Integer, ByVal p1 As Integer, ByVal p2 As String, ByVal p3 As Integer) As Integer
 
     Private Structure ProcessEntry
         Public Size As Integer
@@ -272,42 +271,42 @@ L0:
     End Function
 
     Private Sub OnPlayStateChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        If GetMediaPlayer().playState = WMPPlayState.wmppsStopped Then
-            If GetPlayButton().Text = StringDecoder.GetString(313387335) & CodeTable.Labels(CInt(CodeTable.Code11)) And Not (_pendingTrack = StringDecoder.GetString(313382550)) Then
-                GetMediaPlayer().Ctlcontrols.currentPosition = GlobalState.TimeoutSeconds
-                GetMediaPlayer().settings.rate = CDbl(1 + GetSpeedSelector().Value / 10)
-                GetMediaPlayer().Ctlcontrols.play()
+        If axWindowsMediaPlayer.playState = WMPPlayState.wmppsStopped Then
+            If buttonRepeat.Text = StringDecoder.GetString(313387335) & CodeTable.Labels(CInt(CodeTable.Code11)) And Not (_pendingTrack = StringDecoder.GetString(313382550)) Then
+                axWindowsMediaPlayer.Ctlcontrols.currentPosition = GlobalState.TimeoutSeconds
+                axWindowsMediaPlayer.settings.rate = CDbl(1 + numericUpDownPlayingSpeed.Value / 10)
+                axWindowsMediaPlayer.Ctlcontrols.play()
                 _elapsedSeconds += 1
-                GetRepeatCountLabel().Text = _elapsedSeconds.ToString()
+                labelShowRepeatTimes.Text = _elapsedSeconds.ToString()
                 Return
             End If
             _pendingTrack = String.Empty
-            GetPlayPauseImage().Tag = 1
-            GetPositionTimer().Enabled = False
-            GetProgressSlider().Left = 0
-            GetNoticeLabel().Text = String.Empty
-            GetStatusImage().Image = ImageResources.LoadBitmap12()
-            GetPlayPauseImage().Image = ImageResources.LoadBitmap14()
-            GetRepeatTimer().Enabled = False
-            GetPlayButton().Text = StringDecoder.GetString(313387335) & CodeTable.Labels(CInt(CodeTable.Code52))
-            GetPlayButton().BackColor = Color.Transparent
-            GetPlayButton().ForeColor = Color.Black
-            If GetPlaylist().Items.Count > 0 Then
+            buttonPlay.Tag = 1
+            timerProgressTop.Enabled = False
+            labelProgressTop.Left = labelProgressBack.Left
+            labelPlayingTime.Text = String.Empty
+            buttonStop.Image = ImageResources.LoadBitmap12()
+            buttonPlay.Image = ImageResources.LoadBitmap14()
+            timerRepeat.Enabled = False
+            buttonRepeat.Text = StringDecoder.GetString(313387335) & CodeTable.Labels(CInt(CodeTable.Code52))
+            buttonRepeat.BackColor = Color.Transparent
+            buttonRepeat.ForeColor = Color.Black
+            If listBoxBookmarks.Items.Count > 0 Then
                 Dim index As Integer
-                For index = 0 To GetPlaylist().Items.Count - 1
-                    GetPlaylist().Items(index) = Space(3) & GetPlaylist().Items(index).ToString().Substring(3)
+                For index = 0 To listBoxBookmarks.Items.Count - 1
+                    listBoxBookmarks.Items(index) = Space(3) & listBoxBookmarks.Items(index).ToString().Substring(3)
                 Next
             End If
         End If
-        If GetMediaPlayer().playState = WMPPlayState.wmppsPlaying Then
-            GetPlayPauseImage().Tag = 2
-            GetPositionTimer().Enabled = True
-            GetStatusImage().Image = ImageResources.LoadBitmap11()
-            GetPlayPauseImage().Image = ImageResources.LoadBitmap15()
+        If axWindowsMediaPlayer.playState = WMPPlayState.wmppsPlaying Then
+            buttonPlay.Tag = 2
+            timerProgressTop.Enabled = True
+            buttonStop.Image = ImageResources.LoadBitmap11()
+            buttonPlay.Image = ImageResources.LoadBitmap15()
         End If
-        If GetMediaPlayer().playState = WMPPlayState.wmppsPaused Then
-            GetPositionTimer().Enabled = False
-            GetStatusImage().Image = ImageResources.LoadBitmap12()
+        If axWindowsMediaPlayer.playState = WMPPlayState.wmppsPaused Then
+            timerProgressTop.Enabled = False
+            buttonStop.Image = ImageResources.LoadBitmap12()
         End If
     End Sub
 
@@ -316,7 +315,7 @@ L0:
         Dim marker As String
         Dim boxHeight As Integer
         Dim heightText, leftText As String
-        Dim documentText As String = Trim(GetBrowser().DocumentText)
+        Dim documentText As String = Trim(webBrowserAdsCheck.DocumentText)
         marker = documentText.Substring(0, 8)
         If marker = StringDecoder.GetString(313386664) Then
             leftText = documentText.Substring(9, 4)
@@ -345,43 +344,43 @@ L0:
                 heightText = heightText.Substring(dashPosition - 1)
             End If
             boxHeight = CInt(heightText)
-            GetPreviewBrowser().Left = GlobalState.DefaultLimit
-            GetPreviewBrowser().Top = boxTop
-            GetPreviewBrowser().Width = boxWidth
-            GetPreviewBrowser().Height = boxHeight
-            GetPreviewBrowser().Navigate(GlobalState.AboutText)
-            GetPreviewBrowser().Visible = True
+            webBrowserAdsPlay.Left = GlobalState.DefaultLimit
+            webBrowserAdsPlay.Top = boxTop
+            webBrowserAdsPlay.Width = boxWidth
+            webBrowserAdsPlay.Height = boxHeight
+            webBrowserAdsPlay.Navigate(GlobalState.AboutText)
+            webBrowserAdsPlay.Visible = True
             Exit Sub
         End If
-        GetPreviewBrowser().Visible = False
+        webBrowserAdsPlay.Visible = False
         Exit Sub
 L0:
-        GetPreviewBrowser().Visible = False
+        webBrowserAdsPlay.Visible = False
     End Sub
 
     Private Sub OnNavigateTimerTick(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        GetRefreshTimer().Enabled = False
-        GetBrowser().Navigate(GlobalState.ReadmePath)
+        timerAdsCheck.Enabled = False
+        webBrowserAdsCheck.Navigate(GlobalState.ReadmePath)
     End Sub
 
     Private Sub OnPositionTimerTick2(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        If GetPlayButton().Text = StringDecoder.GetString(313387335) & CodeTable.Labels(CInt(CodeTable.Code11)) Then
-            OnPlayToggleClick(GetPlayButton(), New System.EventArgs)
+        If buttonRepeat.Text = StringDecoder.GetString(313387335) & CodeTable.Labels(CInt(CodeTable.Code11)) Then
+            OnPlayToggleClick(buttonRepeat, New System.EventArgs)
         End If
-        If GlobalState.DelaySeconds + 0.1 >= GetMediaPlayer().currentMedia.duration Then
-            GlobalState.DelaySeconds = GetMediaPlayer().currentMedia.duration - 1
+        If GlobalState.DelaySeconds + 0.1 >= axWindowsMediaPlayer.currentMedia.duration Then
+            GlobalState.DelaySeconds = axWindowsMediaPlayer.currentMedia.duration - 1
         End If
         Dim nextPosition As Double = GlobalState.DelaySeconds + (GlobalState.DelaySeconds - GlobalState.TimeoutSeconds)
-        GetPlayEndPointLabel().Text = FormatTime(CDec(GlobalState.DelaySeconds))
-        GetStartPointLabel().Text = FormatTime(CDec(nextPosition))
+        labelStartPosition.Text = FormatTime(CDec(GlobalState.DelaySeconds))
+        labelEndPosition.Text = FormatTime(CDec(nextPosition))
         GlobalState.TimeoutSeconds = GlobalState.DelaySeconds
         GlobalState.DelaySeconds = nextPosition
-        OnPlayToggleClick(GetPlayButton(), New System.EventArgs)
+        OnPlayToggleClick(buttonRepeat, New System.EventArgs)
     End Sub
 
     Private Sub OnDelayTimerTick(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        GetAnimationTimer().Enabled = False
-        OnTogglePanelClick(GetTitleLabel(), New System.EventArgs)
+        timerAfterLoad.Enabled = False
+        OnTogglePanelClick(labelTextBoxDictationVisible, New System.EventArgs)
     End Sub
 
 End Class

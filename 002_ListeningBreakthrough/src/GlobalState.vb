@@ -92,6 +92,10 @@ Module GlobalState
     ''' </summary>
     Public Declare Function GetSystemMetrics Lib "user32" (ByVal nIndex As Integer) As Integer
 
+    Public Function IsInDocFolder(ByVal path As String) As Boolean
+        Return path.StartsWith(Connection.DataPath, StringComparison.OrdinalIgnoreCase)
+    End Function
+
     Public Structure WindowPlacementData
         Public X As Integer
         Public Y As Integer
@@ -104,6 +108,7 @@ Module GlobalState
         Public IsMaximized As Boolean
         Public Flags As UInteger
         Public Title As String
+        Public FileName As String
     End Structure
 
     Public Structure ConnectionInfo
@@ -111,5 +116,9 @@ Module GlobalState
         Public Username As String
         Public Secret As String
         Public Endpoint As String
+        Public ProductName As String
+        Public FullTitle As String
+        Public AppPath As String
+        Public DataPath As String
     End Structure
 End Module

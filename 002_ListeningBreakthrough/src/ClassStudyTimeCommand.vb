@@ -1,0 +1,3 @@
+Public Class ClassStudyTimeCommand
+    Public Shared StateDictation As String
+End Class
