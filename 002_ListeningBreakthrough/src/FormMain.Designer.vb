@@ -305,11 +305,12 @@ Partial Public Class FormMain
         'toolStrip
         '
         Me.toolStrip.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.buttonPlay, Me.buttonStop})
+        Me.toolStrip.AutoSize = False
         Me.toolStrip.Dock = System.Windows.Forms.DockStyle.None
         Me.toolStrip.GripStyle = System.Windows.Forms.ToolStripGripStyle.Hidden
         Me.toolStrip.Location = New System.Drawing.Point(0, 38)
         Me.toolStrip.Name = "toolStrip"
-        Me.toolStrip.Size = New System.Drawing.Size(90, 25)
+        Me.toolStrip.Size = New System.Drawing.Size(112, 25)
         Me.buttonPlay.Text = "Play"
         Me.buttonPlay.Tag = 1
         Me.buttonStop.Text = "Stop"
@@ -434,7 +435,7 @@ Partial Public Class FormMain
         'FormMain
         '
         Me.ClientSize = New System.Drawing.Size(960, 695)
-        Me.Controls.AddRange(New System.Windows.Forms.Control() {Me.labelPlayingTime, Me.webBrowserAdsPlay, Me.axWindowsMediaPlayer, Me.webBrowserAdsCheck, Me.groupBoxBookmark, Me.panelPlay, Me.panelDictation, Me.menuMain})
+        Me.Controls.AddRange(New System.Windows.Forms.Control() {Me.panelPlay, Me.labelPlayingTime, Me.webBrowserAdsPlay, Me.axWindowsMediaPlayer, Me.webBrowserAdsCheck, Me.groupBoxBookmark, Me.panelDictation, Me.menuMain})
         Me.MainMenuStrip = Me.menuMain
         Me.Name = "FormMain"
         Me.menuMain.ResumeLayout(False)
