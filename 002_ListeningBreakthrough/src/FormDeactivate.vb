@@ -82,7 +82,7 @@ Partial Public Class FormDeactivate
         Dim CheckLicenseKey_bool As String
         ' This is the same path choice as in DeleteActivateDataFile_Boolean. Keep the two in step,
         ' or the check and the delete will look at different locations.
-        If LCase(GlobalState.ConfigFile) = "ldat" Or LCase(GlobalState.ConfigFile) = "key" Then
+        If LCase(GlobalState.ConfigFile) = "cdrom" Or LCase(GlobalState.ConfigFile) = "dvdrom" Then
             FormActivate.SetActivatedLicenseKeyPath()
         Else
             FormActivate.SetActivatedUDiskPath()
@@ -119,7 +119,7 @@ Partial Public Class FormDeactivate
 
         On Error GoTo DeteleActivateDataFile_Boolean_Label_Var
 
-        If LCase(GlobalState.ConfigFile) = "ldat" Or LCase(GlobalState.ConfigFile) = "key" Then
+        If LCase(GlobalState.ConfigFile) = "cdrom" Or LCase(GlobalState.ConfigFile) = "dvdrom" Then
             FormActivate.SetActivatedLicenseKeyPath()
         Else
             FormActivate.SetActivatedUDiskPath()

@@ -462,8 +462,8 @@ Partial Public Class FormMain
         AddHandler menuHelpAppSite.Click, AddressOf OnOpenThirdLinkClick
         AddHandler menuCompanyName.Click, AddressOf OnOpenFourthLinkClick
         AddHandler menuHelpBuyNow.Click, AddressOf OnBuyNowClick
-        AddHandler menuHelpActivate.Click, AddressOf OnActivateClick
-        AddHandler menuHelpFreeActivate.Click, AddressOf OnRegisterClick
+        AddHandler menuHelpActivate.Click, AddressOf OnRegisterClick
+        AddHandler menuHelpFreeActivate.Click, AddressOf OnActivateClick
         AddHandler menuHelpDeactivate.Click, AddressOf OnAboutClick
         AddHandler menuHelpCheckUpdate.Click, AddressOf OnOptionsClick
         AddHandler menuHelpAbout.Click, AddressOf OnAboutMenuClick
