@@ -20,13 +20,13 @@ Partial Public Class FormMain
             ' ApplyLabelTexts puts in the box.
             If Not IsNumeric(labelStartPosition.Text.Substring(0, 1)) Then
                 GlobalState.TimeoutSeconds = axWindowsMediaPlayer.Ctlcontrols.currentPosition
-                labelStartPosition.Text = FormatTime(GlobalState.TimeoutSeconds)
+                labelStartPosition.Text = FormatTime(CDec(GlobalState.TimeoutSeconds))
                 Exit Sub
             End If
             ' The floor of 0.1 keeps the begin time from going below zero.
             If GlobalState.TimeoutSeconds >= 0.1 Then
                 GlobalState.TimeoutSeconds = GlobalState.TimeoutSeconds - 0.1
-                labelStartPosition.Text = FormatTime(GlobalState.TimeoutSeconds)
+                labelStartPosition.Text = FormatTime(CDec(GlobalState.TimeoutSeconds))
             End If
 
             ' The list row is rewritten only when both boxes hold times, the source label shows
@@ -99,7 +99,7 @@ Partial Public Class FormMain
         If axWindowsMediaPlayer.playState = wmppsPaused Or axWindowsMediaPlayer.playState = wmppsPlaying Or axWindowsMediaPlayer.playState = wmppsStopped Then
             If Not IsNumeric(labelStartPosition.Text.Substring(0, 1)) Then
                 GlobalState.TimeoutSeconds = axWindowsMediaPlayer.Ctlcontrols.currentPosition
-                labelStartPosition.Text = FormatTime(GlobalState.TimeoutSeconds)
+                labelStartPosition.Text = FormatTime(CDec(GlobalState.TimeoutSeconds))
                 Exit Sub
             End If
             ' With an end time set, the begin time advances only while it is below the end time.
@@ -110,14 +110,14 @@ Partial Public Class FormMain
                     If mode = 0 Then
                         GlobalState.TimeoutSeconds += 0.1
                     End If
-                    labelStartPosition.Text = FormatTime(GlobalState.TimeoutSeconds)
+                    labelStartPosition.Text = FormatTime(CDec(GlobalState.TimeoutSeconds))
                 End If
             Else
                 If GlobalState.TimeoutSeconds < axWindowsMediaPlayer.currentMedia.duration Then
                     If mode = 0 Then
                         GlobalState.TimeoutSeconds += 0.1
                     End If
-                    labelStartPosition.Text = FormatTime(GlobalState.TimeoutSeconds)
+                    labelStartPosition.Text = FormatTime(CDec(GlobalState.TimeoutSeconds))
                 End If
 
             End If
@@ -182,7 +182,7 @@ Partial Public Class FormMain
         If axWindowsMediaPlayer.playState = wmppsPaused Or axWindowsMediaPlayer.playState = wmppsPlaying Or axWindowsMediaPlayer.playState = wmppsStopped Then
             If Not IsNumeric(labelEndPosition.Text.Substring(0, 1)) Then
                 GlobalState.DelaySeconds = axWindowsMediaPlayer.Ctlcontrols.currentPosition
-                labelEndPosition.Text = FormatTime(GlobalState.DelaySeconds)
+                labelEndPosition.Text = FormatTime(CDec(GlobalState.DelaySeconds))
                 Exit Sub
             End If
             ' With a begin time set, the end time only moves back while it is still above the
@@ -191,7 +191,7 @@ Partial Public Class FormMain
                 If GlobalState.DelaySeconds > GlobalState.TimeoutSeconds Then
 
                     GlobalState.DelaySeconds -= 0.1
-                    labelEndPosition.Text = FormatTime(GlobalState.DelaySeconds)
+                    labelEndPosition.Text = FormatTime(CDec(GlobalState.DelaySeconds))
 
                 End If
             Else
@@ -200,7 +200,7 @@ Partial Public Class FormMain
                 If GlobalState.DelaySeconds > 0.1 Then
 
                     GlobalState.DelaySeconds -= 0.1
-                    labelEndPosition.Text = FormatTime(GlobalState.DelaySeconds)
+                    labelEndPosition.Text = FormatTime(CDec(GlobalState.DelaySeconds))
 
                 End If
             End If
@@ -265,13 +265,13 @@ Partial Public Class FormMain
         If axWindowsMediaPlayer.playState = wmppsPaused Or axWindowsMediaPlayer.playState = wmppsPlaying Or axWindowsMediaPlayer.playState = wmppsStopped Then
             If Not IsNumeric(labelEndPosition.Text.Substring(0, 1)) Then
                 GlobalState.DelaySeconds = axWindowsMediaPlayer.Ctlcontrols.currentPosition
-                labelEndPosition.Text = FormatTime(GlobalState.DelaySeconds)
+                labelEndPosition.Text = FormatTime(CDec(GlobalState.DelaySeconds))
                 Exit Sub
             End If
             ' The check is made before adding, so the end time never passes the media duration.
             If GlobalState.DelaySeconds + 0.1 <= axWindowsMediaPlayer.currentMedia.duration Then
                 GlobalState.DelaySeconds += 0.1
-                labelEndPosition.Text = FormatTime(GlobalState.DelaySeconds)
+                labelEndPosition.Text = FormatTime(CDec(GlobalState.DelaySeconds))
             End If
 
             ' The row-rewrite rules are the same as in RetractStart.
