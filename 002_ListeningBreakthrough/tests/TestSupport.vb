@@ -100,13 +100,4 @@ Friend Module TestSupport
         WhenOpen(Function(f) f.GetType().Name = "MessageBoxForm",
                  Sub(f) FindControl(Of Button)(f, Function(b) b.Text.Replace("&", "") = buttonText).PerformClick())
     End Sub
-
-    ''' <summary>Types a path into the next file dialog's file name box and presses its accept button.</summary>
-    Sub AnswerFileDialog(ByVal path As String)
-        WhenOpen(Function(f) f.GetType().Name = "DialogForm",
-                 Sub(f)
-                     FindControl(Of ComboBox)(f, Function(c) c.GetType() Is GetType(ComboBox) AndAlso c.DropDownStyle = ComboBoxStyle.DropDown).Text = path
-                     CType(f.AcceptButton, Button).PerformClick()
-                 End Sub)
-    End Sub
 End Module
