@@ -32,7 +32,7 @@ Public Class FormUpdate
     End Sub
 
     Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
-        LabelTime.Text = DateDiff(String.Empty, O_StartTime, Now)
+        LabelTime.Text = DateDiff(DateInterval.Second, O_StartTime, Now)
         LabelTime.Text &= String.Empty
     End Sub
 

@@ -50,6 +50,9 @@ Public Class FormsTests
             Assert.True(f.Timer1.Enabled)
             ' The request's cache-busting number: freshly made, digits only.
             Assert.Matches("^[0-9]+$", GlobalState.Domain)
+            ' One tick of the clock: the label shows the whole seconds since Check was clicked.
+            UiKit.Raise(f.Timer1, "OnTick", EventArgs.Empty)
+            Assert.Matches("^[0-9]+$", f.LabelTime.Text)
             f.Timer1.Enabled = False
         End Using
     End Sub
