@@ -58,6 +58,35 @@ Public Class FormsTests
     End Sub
 
     <Fact>
+    Public Sub LanguageMenu_AppliesTheLanguageFileAndSavesTheChoice()
+        Dim dir = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
+        Directory.CreateDirectory(dir)
+        GlobalState.LicenseKey = dir & Path.DirectorySeparatorChar
+        Dim saved = GlobalState.LicenseKey & StringDecoder.GetString(313381073)
+        ' The file the program reads for a language name: one label a line, UTF-16.
+        Dim languageFile = Function(name As String) Application.StartupPath & StringDecoder.GetString(313387956) & name & StringDecoder.GetString(313387993)
+        Dim lines = Enumerable.Range(1, 100).Select(Function(i) "line" & i)
+        File.WriteAllLines(languageFile("English"), lines, System.Text.Encoding.Unicode)
+        Try
+            Using main As New FormMain()
+                ' A name with no file leaves the texts as they were and saves nothing.
+                Dim before = main.menuFile.Text
+                main.LanguageUIReadFile("NoSuchLanguage")
+                Assert.Equal(before, main.menuFile.Text)
+                Assert.False(File.Exists(saved))
+
+                main.menuFileLanguageEnglish.PerformClick()
+                Assert.Equal("line34", main.menuFile.Text)
+                Assert.Equal(StringDecoder.GetString(313387335) & "line52", main.buttonRepeat.Text)
+                Assert.Equal("English", File.ReadAllText(saved, System.Text.Encoding.Unicode))
+            End Using
+        Finally
+            File.Delete(languageFile("English"))
+            Directory.Delete(dir, True)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub Resize_LaysOutTheWindow()
         Using main As New FormMain()
             main.Size = New Size(800, 600)
