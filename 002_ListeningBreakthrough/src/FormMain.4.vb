@@ -487,9 +487,9 @@ Partial Public Class FormMain
         _materialName = _materialName.Substring(_materialName.Length - 2, 2)
 
         ' Seconds are taken with Mod on the Decimal, so any fraction survives into the text split
-        ' below.
+        ' below, written with a period whatever the locale.
         _seconds = strTime Mod 60
-        _downloadUrl = CStr(_seconds)
+        _downloadUrl = _seconds.ToString(Globalization.CultureInfo.InvariantCulture)
         Dim dotIndex As Integer = _downloadUrl.IndexOf(StringDecoder.GetString(313378671))
         If (dotIndex > -1) Then
             ' The split uses a literal period.
@@ -530,7 +530,7 @@ Partial Public Class FormMain
         Dim secondsText As String
         secondsText = strTime.Substring(6)
 
-        secondsValue = CDec(secondsText)
+        secondsValue = Decimal.Parse(secondsText, Globalization.CultureInfo.InvariantCulture)
 
         ParseTime = hourSeconds + minuteSeconds + secondsValue
     End Function

@@ -117,6 +117,21 @@ Public Class BookmarkTests
     Public Sub ParseTime_ReadsFixedPositionsOnly()
         Assert.Equal(40333D, CDec(Invoke(Form, "ParseTime", "11 12 13")))
     End Sub
+
+    <Fact>
+    Public Sub MarkTimes_DoNotFollowACommaLocale()
+        Dim thread As Threading.Thread = Threading.Thread.CurrentThread
+        Dim before As Globalization.CultureInfo = thread.CurrentCulture
+        Try
+            thread.CurrentCulture = Globalization.CultureInfo.InvariantCulture
+            Dim pointText As String = CStr(Invoke(Form, "FormatTime", 5.4D))
+            thread.CurrentCulture = New Globalization.CultureInfo("de-DE")
+            Assert.Equal(pointText, CStr(Invoke(Form, "FormatTime", 5.4D)))
+            Assert.Equal(5.4D, CDec(Invoke(Form, "ParseTime", "00:00:05.4")))
+        Finally
+            thread.CurrentCulture = before
+        End Try
+    End Sub
 End Class
 
 ''' <summary>FormAddNote writes into the default FormMain instance, so this uses My.Forms.FormMain.</summary>
