@@ -38,6 +38,7 @@ Partial Public Class FormMain
         If listBoxBookmarks.Items.Count <= 0 Then Exit Sub
         If MessageBox.Show(CodeTable.Labels(CodeTable.Code6), GlobalState.Banner, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
             listBoxBookmarks.Items.Clear()
+            _currentTrackIndex = -1
         End If
     End Sub
     Private Sub OnOptionsClick2(sender As Object, e As EventArgs)

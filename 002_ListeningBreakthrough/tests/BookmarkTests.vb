@@ -69,9 +69,17 @@ Public Class BookmarkTests
     <InlineData("No", 3)>
     Public Sub ClearButton_EmptiesListAfterQuestion(ByVal answer As String, ByVal count As Integer)
         AddThree()
+        SetField(Form, "_currentTrackIndex", 2)          ' as playing the last bookmark leaves it
         AnswerMessageBox(answer)
         Click(Form.buttonClearAll)
         Assert.Equal(count, List.Items.Count)
+        If count > 0 Then Return
+        ' A shorter list made after clearing: its first row deletes cleanly.
+        Click(Form.buttonAddBookmark) : Click(Form.buttonAddBookmark)
+        List.SelectedIndex = 0
+        AnswerMessageBox("Yes")
+        Invoke(List, "OnKeyDown", New KeyEventArgs(Keys.Delete))
+        Assert.Equal(1, List.Items.Count)
     End Sub
 
     <Theory>
