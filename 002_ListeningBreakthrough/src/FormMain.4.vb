@@ -102,10 +102,10 @@ Partial Public Class FormMain
                 labelStartPosition.Text = FormatTime(CDec(GlobalState.TimeoutSeconds))
                 Exit Sub
             End If
-            ' With an end time set, the begin time advances only while it is below the end time.
-            ' Without one, the media duration is the limit.
+            ' With an end time set, the begin time advances only while the step keeps it at or below
+            ' the end time. Without one, the media duration is the limit.
             If IsNumeric(labelEndPosition.Text.Substring(0, 1)) Then
-                If GlobalState.TimeoutSeconds < GlobalState.DelaySeconds Then
+                If GlobalState.TimeoutSeconds + 0.1 <= GlobalState.DelaySeconds Then
 
                     If mode = 0 Then
                         GlobalState.TimeoutSeconds += 0.1
@@ -113,7 +113,7 @@ Partial Public Class FormMain
                     labelStartPosition.Text = FormatTime(CDec(GlobalState.TimeoutSeconds))
                 End If
             Else
-                If GlobalState.TimeoutSeconds < axWindowsMediaPlayer.currentMedia.duration Then
+                If GlobalState.TimeoutSeconds + 0.1 <= axWindowsMediaPlayer.currentMedia.duration Then
                     If mode = 0 Then
                         GlobalState.TimeoutSeconds += 0.1
                     End If
@@ -185,10 +185,10 @@ Partial Public Class FormMain
                 labelEndPosition.Text = FormatTime(CDec(GlobalState.DelaySeconds))
                 Exit Sub
             End If
-            ' With a begin time set, the end time only moves back while it is still above the
-            ' begin time.
+            ' With a begin time set, the end time only moves back while the step keeps it at or
+            ' above the begin time.
             If IsNumeric(labelStartPosition.Text.Substring(0, 1)) Then
-                If GlobalState.DelaySeconds > GlobalState.TimeoutSeconds Then
+                If GlobalState.DelaySeconds - 0.1 >= GlobalState.TimeoutSeconds Then
 
                     GlobalState.DelaySeconds -= 0.1
                     labelEndPosition.Text = FormatTime(CDec(GlobalState.DelaySeconds))
