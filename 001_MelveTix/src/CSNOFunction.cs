@@ -236,7 +236,7 @@ namespace MelveTix
                     {
                         case 0: WinVersion_String = "Windows 95"; OSVersion_UInt16 = 1400; break;
                         case 10:
-                            if (OSI.Version.Revision.ToString() == "2222A") //Windows 98 Second Edition
+                            if ((OSI.Version.Build & 0xFFFF) == 2222) //Windows 98 Second Edition: build 2222 in the low word (Windows 98 is 1998)
                             {
                                 WinVersion_String = "Windows 98 Second Edition";
                                 OSVersion_UInt16 = 1410;
