@@ -1,15 +1,15 @@
 Public Class FormAddNote
 
     ''' <summary>
-    ''' GlobalState.Skin must hold at least 24 characters: the first 24 are the bookmark text, the
+    ''' GlobalState.SelectedBookmark must hold at least 24 characters: the first 24 are the bookmark text, the
     ''' rest is the note, trimmed.
     ''' </summary>
     Private Sub FormAddNote_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         BookmarkTextLabel.Text = String.Empty
         NoteTextBox.Text = String.Empty
-        BookmarkTextLabel.Text = GlobalState.Skin.Substring(0, 24)
-        If GlobalState.Skin.Length > 24 Then
-            NoteTextBox.Text = Trim$(GlobalState.Skin.Substring(24))
+        BookmarkTextLabel.Text = GlobalState.SelectedBookmark.Substring(0, 24)
+        If GlobalState.SelectedBookmark.Length > 24 Then
+            NoteTextBox.Text = Trim$(GlobalState.SelectedBookmark.Substring(24))
         End If
         Set_FormAddNote_Language()
         RefreshTimer.Enabled = True
@@ -32,7 +32,7 @@ Public Class FormAddNote
     End Sub
 
     ''' <summary>
-    ''' Writes the entry back at index GlobalState.RetryCount; on error shows it and returns False.
+    ''' Writes the entry back at index GlobalState.SelectedBookmarkIndex; on error shows it and returns False.
     ''' </summary>
     Private Function CorrectListbox() As Boolean
         ' Return True On Success
@@ -45,7 +45,7 @@ Public Class FormAddNote
         NoteText = Trim$(NoteTextBox.Text)
         ' Example: a 24-character bookmark and note "verb" give a 30-character entry; an empty
         ' note leaves the bookmark and two spaces.
-        FormMain.listBoxBookmarks.Items(GlobalState.RetryCount) = _
+        FormMain.listBoxBookmarks.Items(GlobalState.SelectedBookmarkIndex) = _
          LabelText & Space(2) & NoteText
         Exit Function
 ErrorHandler:

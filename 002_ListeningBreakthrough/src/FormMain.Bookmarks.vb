@@ -45,7 +45,7 @@ Partial Public Class FormMain
         FormAddNote.ShowDialog()
     End Sub
     Private Sub PlaySelectedTrack(sender As Object, e As EventArgs)
-        If File.Exists(GlobalState.Separator) = False Then Exit Sub
+        If File.Exists(GlobalState.MediaFile) = False Then Exit Sub
         If listBoxBookmarks.Items.Count = 0 Then Exit Sub
         If listBoxBookmarks.SelectedIndex < 0 Then Exit Sub
         Dim song_searchue As String
@@ -60,14 +60,14 @@ Partial Public Class FormMain
         mysepoint = song_searchue.IndexOf(StringDecoder.GetString(313379635))
         mystrString = song_searchue.Substring(0, mysepoint)
         mystrString2 = song_searchue.Substring(mysepoint + 1)
-        GlobalState.TimeoutSeconds = Convert.ToDouble(ParseTime(mystrString))
+        GlobalState.StartPosition = Convert.ToDouble(ParseTime(mystrString))
         labelStartPosition.Text = mystrString
-        GlobalState.DelaySeconds = Convert.ToDouble(ParseTime(mystrString2))
+        GlobalState.EndPosition = Convert.ToDouble(ParseTime(mystrString2))
         labelEndPosition.Text = mystrString2
         buttonRepeat.Text = StringDecoder.GetString(313387335) + CodeTable.Labels(CodeTable.Code11)
         buttonRepeat.BackColor = Color.Blue
         buttonRepeat.ForeColor = Color.Yellow
-        axWindowsMediaPlayer.Ctlcontrols.currentPosition = GlobalState.TimeoutSeconds
+        axWindowsMediaPlayer.Ctlcontrols.currentPosition = GlobalState.StartPosition
         _currentTrackIndex = listBoxBookmarks.SelectedIndex
         Dim jiaru As Integer
         ' Every item's prefix is reset to three spaces, and then only the playing item gets the
@@ -79,10 +79,10 @@ Partial Public Class FormMain
         listBoxBookmarks.SelectedIndex = _currentTrackIndex
         listBoxBookmarks.Items(_currentTrackIndex) = Space(1) + StringDecoder.GetString(313387388) + Space(1) + listBoxBookmarks.Items(_currentTrackIndex).ToString.Substring(3)
         _isActivated = True
-        ToPlay(GlobalState.Separator)
+        ToPlay(GlobalState.MediaFile)
         ' The start position is set again after ToPlay, so the segment start still holds once that
         ' call has run.
-        axWindowsMediaPlayer.Ctlcontrols.currentPosition = GlobalState.TimeoutSeconds
+        axWindowsMediaPlayer.Ctlcontrols.currentPosition = GlobalState.StartPosition
         ResetElapsedSeconds()
         timerRepeat.Enabled = True
     End Sub
@@ -116,8 +116,8 @@ Partial Public Class FormMain
                 menuBookmarkAddNote.Enabled = True
                 ' The selected index and text are recorded for the rename item. The index is -1
                 ' when the list has items but none is selected.
-                GlobalState.RetryCount = listBoxBookmarks.SelectedIndex
-                GlobalState.Skin = listBoxBookmarks.Text
+                GlobalState.SelectedBookmarkIndex = listBoxBookmarks.SelectedIndex
+                GlobalState.SelectedBookmark = listBoxBookmarks.Text
             End If
         End If
     End Sub
@@ -255,7 +255,7 @@ Partial Public Class FormMain
         OpenFileDialogReadOnly.Title = GlobalState.Greeting
         OpenFileDialogReadOnly.Filter = StringDecoder.GetString(313387132)
         If OpenFileDialogReadOnly.ShowDialog() = Windows.Forms.DialogResult.OK Then
-            GlobalState.Prefix = OpenFileDialogReadOnly.FileName
+            GlobalState.BookmarkFile = OpenFileDialogReadOnly.FileName
             Using sr As New StreamReader(OpenFileDialogReadOnly.FileName)
                 Do
                     myString = sr.ReadLine
@@ -291,7 +291,7 @@ Partial Public Class FormMain
         OpenLyricDialog.Filter = StringDecoder.GetString(313387904)
         OpenLyricDialog.Title = GlobalState.Notice
         If OpenLyricDialog.ShowDialog() = Windows.Forms.DialogResult.OK Then
-            GlobalState.Suffix = OpenLyricDialog.FileName
+            GlobalState.DictationFile = OpenLyricDialog.FileName
             textBoxDictation.Text = IO.File.ReadAllText(OpenLyricDialog.FileName, System.Text.Encoding.Unicode)
         End If
         OpenLyricDialog = Nothing
@@ -305,7 +305,7 @@ Partial Public Class FormMain
         WriteAsFileDialogSaveFlie.Filter = StringDecoder.GetString(313387904)
         WriteAsFileDialogSaveFlie.Title = GlobalState.WarningText
         If WriteAsFileDialogSaveFlie.ShowDialog() = Windows.Forms.DialogResult.OK Then
-            GlobalState.Suffix = WriteAsFileDialogSaveFlie.FileName
+            GlobalState.DictationFile = WriteAsFileDialogSaveFlie.FileName
             ' The text is trimmed and written as UTF-16, which is the same encoding OpenLyricsFile
             ' reads.
             IO.File.WriteAllText(WriteAsFileDialogSaveFlie.FileName, textBoxDictation.Text.Trim, System.Text.Encoding.Unicode)
@@ -352,7 +352,7 @@ ERRORHAPPEND:
     End Sub
     Private Sub OnSaveLyricsAutoClick(sender As Object, e As EventArgs)
         If textBoxDictation.Text.Trim.Length = 0 Then Exit Sub
-        If (File.Exists(GlobalState.Suffix) = True) And (labelDictationMaterial.Text.Length > 0) Then
+        If (File.Exists(GlobalState.DictationFile) = True) And (labelDictationMaterial.Text.Length > 0) Then
             Dim str1Path, str2Path As String
             str1Path = String.Empty
             str2Path = String.Empty
@@ -360,9 +360,9 @@ ERRORHAPPEND:
             LinearRead = 0
             ' This uses the same directory comparison as the playlist save, applied to the last
             ' lyrics file.
-            For LinearRead = GlobalState.Suffix.Length - 1 To 1 Step -1
-                If GlobalState.Suffix.Substring(LinearRead, 1) = StringDecoder.GetString(313378671) Then
-                    str1Path = GlobalState.Suffix.Substring(0, LinearRead)
+            For LinearRead = GlobalState.DictationFile.Length - 1 To 1 Step -1
+                If GlobalState.DictationFile.Substring(LinearRead, 1) = StringDecoder.GetString(313378671) Then
+                    str1Path = GlobalState.DictationFile.Substring(0, LinearRead)
                     Exit For
                 End If
             Next LinearRead
@@ -402,7 +402,7 @@ ERRORHAPPEND:
     End Sub
     Private Sub OnSavePlaylistClick(sender As Object, e As EventArgs)
         If listBoxBookmarks.Items.Count <= 0 Then Exit Sub
-        If (File.Exists(GlobalState.Prefix) = True) And (labelDictationMaterial.Text.Length > 0) Then
+        If (File.Exists(GlobalState.BookmarkFile) = True) And (labelDictationMaterial.Text.Length > 0) Then
             Dim str1Path, str2Path As String
             str1Path = String.Empty
             str2Path = String.Empty
@@ -411,9 +411,9 @@ ERRORHAPPEND:
             ' Both loops take the text before the last separator character. They stop at index 1,
             ' so a separator at index 0 leaves the path empty. If the two directory parts match,
             ' the playlist is overwritten in place; otherwise Save As is offered.
-            For LinearRead = GlobalState.Prefix.Length - 1 To 1 Step -1
-                If GlobalState.Prefix.Substring(LinearRead, 1) = StringDecoder.GetString(313378671) Then
-                    str1Path = GlobalState.Prefix.Substring(0, LinearRead)
+            For LinearRead = GlobalState.BookmarkFile.Length - 1 To 1 Step -1
+                If GlobalState.BookmarkFile.Substring(LinearRead, 1) = StringDecoder.GetString(313378671) Then
+                    str1Path = GlobalState.BookmarkFile.Substring(0, LinearRead)
                     Exit For
                 End If
             Next LinearRead
@@ -434,7 +434,7 @@ ERRORHAPPEND:
         End If
     End Sub
     Private Sub SavePlaylistToFile()
-        Dim mywrite As StreamWriter = New StreamWriter(GlobalState.Prefix)
+        Dim mywrite As StreamWriter = New StreamWriter(GlobalState.BookmarkFile)
         Try
             ' Only the first of the two accepted headers is written, and each item loses its
             ' 3-character prefix, so the saved file loads back as the same list.
@@ -465,9 +465,9 @@ ERRORHAPPEND:
                     mywrite.WriteLine(listBoxBookmarks.Items(mystringi).ToString.Substring(3))
                 Next
                 mywrite.Close()
-                ' Prefix changes to the new file only after every line has been written, so later
+                ' BookmarkFile changes to the new file only after every line has been written, so later
                 ' plain saves target this file.
-                GlobalState.Prefix = WriteAsBOSaveFileDialogSaveFile.FileName
+                GlobalState.BookmarkFile = WriteAsBOSaveFileDialogSaveFile.FileName
             Finally
                 If Not (mywrite) Is Nothing Then
                     mywrite.Dispose()

@@ -273,7 +273,7 @@ L0:
     Private Sub OnPlayStateChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
         If axWindowsMediaPlayer.playState = WMPPlayState.wmppsStopped Then
             If buttonRepeat.Text = StringDecoder.GetString(313387335) & CodeTable.Labels(CInt(CodeTable.Code11)) And Not (_pendingTrack = StringDecoder.GetString(313382550)) Then
-                axWindowsMediaPlayer.Ctlcontrols.currentPosition = GlobalState.TimeoutSeconds
+                axWindowsMediaPlayer.Ctlcontrols.currentPosition = GlobalState.StartPosition
                 axWindowsMediaPlayer.settings.rate = CDbl(1 + numericUpDownPlayingSpeed.Value / 10)
                 axWindowsMediaPlayer.Ctlcontrols.play()
                 _elapsedSeconds += 1
@@ -367,14 +367,14 @@ L0:
         If buttonRepeat.Text = StringDecoder.GetString(313387335) & CodeTable.Labels(CInt(CodeTable.Code11)) Then
             OnPlayToggleClick(buttonRepeat, New System.EventArgs)
         End If
-        If GlobalState.DelaySeconds + 0.1 >= axWindowsMediaPlayer.currentMedia.duration Then
-            GlobalState.DelaySeconds = axWindowsMediaPlayer.currentMedia.duration - 1
+        If GlobalState.EndPosition + 0.1 >= axWindowsMediaPlayer.currentMedia.duration Then
+            GlobalState.EndPosition = axWindowsMediaPlayer.currentMedia.duration - 1
         End If
-        Dim nextPosition As Double = GlobalState.DelaySeconds + (GlobalState.DelaySeconds - GlobalState.TimeoutSeconds)
-        labelStartPosition.Text = FormatTime(CDec(GlobalState.DelaySeconds))
+        Dim nextPosition As Double = GlobalState.EndPosition + (GlobalState.EndPosition - GlobalState.StartPosition)
+        labelStartPosition.Text = FormatTime(CDec(GlobalState.EndPosition))
         labelEndPosition.Text = FormatTime(CDec(nextPosition))
-        GlobalState.TimeoutSeconds = GlobalState.DelaySeconds
-        GlobalState.DelaySeconds = nextPosition
+        GlobalState.StartPosition = GlobalState.EndPosition
+        GlobalState.EndPosition = nextPosition
         OnPlayToggleClick(buttonRepeat, New System.EventArgs)
     End Sub
 

@@ -19,14 +19,14 @@ Partial Public Class FormMain
             ' A leading digit is what tells a formatted time from the label text that
             ' ApplyLabelTexts puts in the box.
             If Not IsNumeric(labelStartPosition.Text.Substring(0, 1)) Then
-                GlobalState.TimeoutSeconds = axWindowsMediaPlayer.Ctlcontrols.currentPosition
-                labelStartPosition.Text = FormatTime(CDec(GlobalState.TimeoutSeconds))
+                GlobalState.StartPosition = axWindowsMediaPlayer.Ctlcontrols.currentPosition
+                labelStartPosition.Text = FormatTime(CDec(GlobalState.StartPosition))
                 Exit Sub
             End If
             ' The floor of 0.1 keeps the begin time from going below zero.
-            If GlobalState.TimeoutSeconds >= 0.1 Then
-                GlobalState.TimeoutSeconds = GlobalState.TimeoutSeconds - 0.1
-                labelStartPosition.Text = FormatTime(CDec(GlobalState.TimeoutSeconds))
+            If GlobalState.StartPosition >= 0.1 Then
+                GlobalState.StartPosition = GlobalState.StartPosition - 0.1
+                labelStartPosition.Text = FormatTime(CDec(GlobalState.StartPosition))
             End If
 
             ' The list row is rewritten only when both boxes hold times, the source label shows
@@ -98,26 +98,26 @@ Partial Public Class FormMain
     Private Sub AdvanceStart(ByVal mode As Int16)
         If axWindowsMediaPlayer.playState = wmppsPaused Or axWindowsMediaPlayer.playState = wmppsPlaying Or axWindowsMediaPlayer.playState = wmppsStopped Then
             If Not IsNumeric(labelStartPosition.Text.Substring(0, 1)) Then
-                GlobalState.TimeoutSeconds = axWindowsMediaPlayer.Ctlcontrols.currentPosition
-                labelStartPosition.Text = FormatTime(CDec(GlobalState.TimeoutSeconds))
+                GlobalState.StartPosition = axWindowsMediaPlayer.Ctlcontrols.currentPosition
+                labelStartPosition.Text = FormatTime(CDec(GlobalState.StartPosition))
                 Exit Sub
             End If
             ' With an end time set, the begin time advances only while the step keeps it at or below
             ' the end time. Without one, the media duration is the limit.
             If IsNumeric(labelEndPosition.Text.Substring(0, 1)) Then
-                If GlobalState.TimeoutSeconds + 0.1 <= GlobalState.DelaySeconds Then
+                If GlobalState.StartPosition + 0.1 <= GlobalState.EndPosition Then
 
                     If mode = 0 Then
-                        GlobalState.TimeoutSeconds += 0.1
+                        GlobalState.StartPosition += 0.1
                     End If
-                    labelStartPosition.Text = FormatTime(CDec(GlobalState.TimeoutSeconds))
+                    labelStartPosition.Text = FormatTime(CDec(GlobalState.StartPosition))
                 End If
             Else
-                If GlobalState.TimeoutSeconds + 0.1 <= axWindowsMediaPlayer.currentMedia.duration Then
+                If GlobalState.StartPosition + 0.1 <= axWindowsMediaPlayer.currentMedia.duration Then
                     If mode = 0 Then
-                        GlobalState.TimeoutSeconds += 0.1
+                        GlobalState.StartPosition += 0.1
                     End If
-                    labelStartPosition.Text = FormatTime(CDec(GlobalState.TimeoutSeconds))
+                    labelStartPosition.Text = FormatTime(CDec(GlobalState.StartPosition))
                 End If
 
             End If
@@ -181,26 +181,26 @@ Partial Public Class FormMain
 
         If axWindowsMediaPlayer.playState = wmppsPaused Or axWindowsMediaPlayer.playState = wmppsPlaying Or axWindowsMediaPlayer.playState = wmppsStopped Then
             If Not IsNumeric(labelEndPosition.Text.Substring(0, 1)) Then
-                GlobalState.DelaySeconds = axWindowsMediaPlayer.Ctlcontrols.currentPosition
-                labelEndPosition.Text = FormatTime(CDec(GlobalState.DelaySeconds))
+                GlobalState.EndPosition = axWindowsMediaPlayer.Ctlcontrols.currentPosition
+                labelEndPosition.Text = FormatTime(CDec(GlobalState.EndPosition))
                 Exit Sub
             End If
             ' With a begin time set, the end time only moves back while the step keeps it at or
             ' above the begin time.
             If IsNumeric(labelStartPosition.Text.Substring(0, 1)) Then
-                If GlobalState.DelaySeconds - 0.1 >= GlobalState.TimeoutSeconds Then
+                If GlobalState.EndPosition - 0.1 >= GlobalState.StartPosition Then
 
-                    GlobalState.DelaySeconds -= 0.1
-                    labelEndPosition.Text = FormatTime(CDec(GlobalState.DelaySeconds))
+                    GlobalState.EndPosition -= 0.1
+                    labelEndPosition.Text = FormatTime(CDec(GlobalState.EndPosition))
 
                 End If
             Else
                 ' Without a begin time, the end time only moves back while it is above 0.1, which
                 ' keeps it above zero.
-                If GlobalState.DelaySeconds > 0.1 Then
+                If GlobalState.EndPosition > 0.1 Then
 
-                    GlobalState.DelaySeconds -= 0.1
-                    labelEndPosition.Text = FormatTime(CDec(GlobalState.DelaySeconds))
+                    GlobalState.EndPosition -= 0.1
+                    labelEndPosition.Text = FormatTime(CDec(GlobalState.EndPosition))
 
                 End If
             End If
@@ -264,14 +264,14 @@ Partial Public Class FormMain
 
         If axWindowsMediaPlayer.playState = wmppsPaused Or axWindowsMediaPlayer.playState = wmppsPlaying Or axWindowsMediaPlayer.playState = wmppsStopped Then
             If Not IsNumeric(labelEndPosition.Text.Substring(0, 1)) Then
-                GlobalState.DelaySeconds = axWindowsMediaPlayer.Ctlcontrols.currentPosition
-                labelEndPosition.Text = FormatTime(CDec(GlobalState.DelaySeconds))
+                GlobalState.EndPosition = axWindowsMediaPlayer.Ctlcontrols.currentPosition
+                labelEndPosition.Text = FormatTime(CDec(GlobalState.EndPosition))
                 Exit Sub
             End If
             ' The check is made before adding, so the end time never passes the media duration.
-            If GlobalState.DelaySeconds + 0.1 <= axWindowsMediaPlayer.currentMedia.duration Then
-                GlobalState.DelaySeconds += 0.1
-                labelEndPosition.Text = FormatTime(CDec(GlobalState.DelaySeconds))
+            If GlobalState.EndPosition + 0.1 <= axWindowsMediaPlayer.currentMedia.duration Then
+                GlobalState.EndPosition += 0.1
+                labelEndPosition.Text = FormatTime(CDec(GlobalState.EndPosition))
             End If
 
             ' The row-rewrite rules are the same as in RetractStart.

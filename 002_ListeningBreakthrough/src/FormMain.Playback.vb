@@ -77,7 +77,7 @@ Partial Public Class FormMain
         On Error Resume Next
         If 1 = 1 Then
             ' The path is kept so OnPlayToggleClick can restart the file after playback stops.
-            GlobalState.Separator = tmpFileURL
+            GlobalState.MediaFile = tmpFileURL
             axWindowsMediaPlayer.Visible = True
             axWindowsMediaPlayer.URL = tmpFileURL
             axWindowsMediaPlayer.Ctlcontrols.play()
@@ -90,8 +90,8 @@ Partial Public Class FormMain
     Private Sub OnStartMarkerTick(ByVal sender As System.Object, ByVal e As System.EventArgs)
         ' currentPosition is read only while paused or playing.
         If axWindowsMediaPlayer.playState = WMPLib.WMPPlayState.wmppsPaused Or axWindowsMediaPlayer.playState = WMPLib.WMPPlayState.wmppsPlaying Then
-            GlobalState.TimeoutSeconds = axWindowsMediaPlayer.Ctlcontrols.currentPosition
-            labelStartPosition.Text = FormatTime(CDec(GlobalState.TimeoutSeconds))
+            GlobalState.StartPosition = axWindowsMediaPlayer.Ctlcontrols.currentPosition
+            labelStartPosition.Text = FormatTime(CDec(GlobalState.StartPosition))
             '同步
             If IsNumeric(labelStartPosition.Text.Substring(0, 1)) And IsNumeric(labelEndPosition.Text.Substring(0, 1)) = True And buttonRepeat.Text = StringDecoder.GetString(313387335) & CodeTable.Labels(CodeTable.Code11) AndAlso _currentTrackIndex > -1 AndAlso _isActivated = True Then
                 listBoxBookmarks.SelectedIndex = _currentTrackIndex   '同步
@@ -103,8 +103,8 @@ Partial Public Class FormMain
     End Sub
     Private Sub OnEndMarkerTick(ByVal sender As System.Object, ByVal e As System.EventArgs)
         If axWindowsMediaPlayer.playState = WMPLib.WMPPlayState.wmppsPaused Or axWindowsMediaPlayer.playState = WMPLib.WMPPlayState.wmppsPlaying Then
-            GlobalState.DelaySeconds = axWindowsMediaPlayer.Ctlcontrols.currentPosition
-            labelEndPosition.Text = FormatTime(CDec(GlobalState.DelaySeconds))
+            GlobalState.EndPosition = axWindowsMediaPlayer.Ctlcontrols.currentPosition
+            labelEndPosition.Text = FormatTime(CDec(GlobalState.EndPosition))
             '同步
             If IsNumeric(labelStartPosition.Text.Substring(0, 1)) And IsNumeric(labelEndPosition.Text.Substring(0, 1)) = True And buttonRepeat.Text = StringDecoder.GetString(313387335) & CodeTable.Labels(CodeTable.Code11) AndAlso _currentTrackIndex > -1 AndAlso _isActivated = True Then
                 listBoxBookmarks.SelectedIndex = _currentTrackIndex   '同步
@@ -115,7 +115,7 @@ Partial Public Class FormMain
     '反复播放
     Private Sub OnPlaybackTick(ByVal sender As System.Object, ByVal e As System.EventArgs)
         '再听
-        If axWindowsMediaPlayer.Ctlcontrols.currentPosition >= GlobalState.DelaySeconds Then
+        If axWindowsMediaPlayer.Ctlcontrols.currentPosition >= GlobalState.EndPosition Then
             '重复
             _elapsedSeconds = _elapsedSeconds + 1
             ' 0 means repeat without limit. With "3", passes 1 to 3 seek back, so the segment
@@ -127,7 +127,7 @@ Partial Public Class FormMain
                 labelShowRepeatTimes.Text = _elapsedSeconds.ToString
                 ' Seeking back puts the position below the end mark, so each pass is counted only
                 ' once.
-                axWindowsMediaPlayer.Ctlcontrols.currentPosition = GlobalState.TimeoutSeconds
+                axWindowsMediaPlayer.Ctlcontrols.currentPosition = GlobalState.StartPosition
             End If
         End If
 
@@ -138,29 +138,29 @@ Partial Public Class FormMain
         ' A box that does not start with a digit counts as unset: the start defaults to 0 and the
         ' end to the media duration.
         If IsNumeric(labelStartPosition.Text.Substring(0, 1)) = False Then
-            GlobalState.TimeoutSeconds = 0
-            labelStartPosition.Text = FormatTime(CDec(GlobalState.TimeoutSeconds))
+            GlobalState.StartPosition = 0
+            labelStartPosition.Text = FormatTime(CDec(GlobalState.StartPosition))
         End If
 
         If IsNumeric(labelEndPosition.Text.Substring(0, 1)) = False Then
-            GlobalState.DelaySeconds = (axWindowsMediaPlayer.currentMedia.duration)
-            labelEndPosition.Text = FormatTime(CDec(GlobalState.DelaySeconds))
+            GlobalState.EndPosition = (axWindowsMediaPlayer.currentMedia.duration)
+            labelEndPosition.Text = FormatTime(CDec(GlobalState.EndPosition))
         End If
         If axWindowsMediaPlayer.playState = WMPLib.WMPPlayState.wmppsPlaying Or axWindowsMediaPlayer.playState = WMPLib.WMPPlayState.wmppsPaused Then
             ' Marks set in the wrong order are swapped, so 12.5 and 4.0 become start 4.0 and end
             ' 12.5. OnPlaybackTick relies on start < end.
-            If GlobalState.TimeoutSeconds > GlobalState.DelaySeconds Then
-                _positionSeconds = GlobalState.TimeoutSeconds
-                GlobalState.TimeoutSeconds = GlobalState.DelaySeconds
-                GlobalState.DelaySeconds = _positionSeconds
-                labelStartPosition.Text = FormatTime(CDec(GlobalState.TimeoutSeconds))
-                labelEndPosition.Text = FormatTime(CDec(GlobalState.DelaySeconds))
+            If GlobalState.StartPosition > GlobalState.EndPosition Then
+                _positionSeconds = GlobalState.StartPosition
+                GlobalState.StartPosition = GlobalState.EndPosition
+                GlobalState.EndPosition = _positionSeconds
+                labelStartPosition.Text = FormatTime(CDec(GlobalState.StartPosition))
+                labelEndPosition.Text = FormatTime(CDec(GlobalState.EndPosition))
             End If
             ' The button text is the loop state: the Code52 label means idle and the Code11 label
             ' means looping.
             If buttonRepeat.Text = StringDecoder.GetString(313387335) & CodeTable.Labels(CodeTable.Code52) Then
                 buttonRepeat.Text = StringDecoder.GetString(313387335) & CodeTable.Labels(CodeTable.Code11)
-                axWindowsMediaPlayer.Ctlcontrols.currentPosition = GlobalState.TimeoutSeconds
+                axWindowsMediaPlayer.Ctlcontrols.currentPosition = GlobalState.StartPosition
                 ' The repeat count restarts from zero for each new loop.
                 ResetElapsedSeconds()
                 timerRepeat.Enabled = True
@@ -170,18 +170,18 @@ Partial Public Class FormMain
             End If
         End If
         '-
-        If axWindowsMediaPlayer.playState = WMPLib.WMPPlayState.wmppsStopped And File.Exists(GlobalState.Separator) = True Then
-            If GlobalState.TimeoutSeconds > GlobalState.DelaySeconds Then
-                _positionSeconds = GlobalState.TimeoutSeconds
-                GlobalState.TimeoutSeconds = GlobalState.DelaySeconds
-                GlobalState.DelaySeconds = _positionSeconds
-                labelStartPosition.Text = FormatTime(CDec(GlobalState.TimeoutSeconds))
-                labelEndPosition.Text = FormatTime(CDec(GlobalState.DelaySeconds))
+        If axWindowsMediaPlayer.playState = WMPLib.WMPPlayState.wmppsStopped And File.Exists(GlobalState.MediaFile) = True Then
+            If GlobalState.StartPosition > GlobalState.EndPosition Then
+                _positionSeconds = GlobalState.StartPosition
+                GlobalState.StartPosition = GlobalState.EndPosition
+                GlobalState.EndPosition = _positionSeconds
+                labelStartPosition.Text = FormatTime(CDec(GlobalState.StartPosition))
+                labelEndPosition.Text = FormatTime(CDec(GlobalState.EndPosition))
             End If
             If buttonRepeat.Text = StringDecoder.GetString(313387335) & CodeTable.Labels(CodeTable.Code52) Then
                 buttonRepeat.Text = StringDecoder.GetString(313387335) & CodeTable.Labels(CodeTable.Code11)
-                ToPlay(GlobalState.Separator)
-                axWindowsMediaPlayer.Ctlcontrols.currentPosition = GlobalState.TimeoutSeconds
+                ToPlay(GlobalState.MediaFile)
+                axWindowsMediaPlayer.Ctlcontrols.currentPosition = GlobalState.StartPosition
                 ResetElapsedSeconds()
                 timerRepeat.Enabled = True
             Else
@@ -210,12 +210,12 @@ Partial Public Class FormMain
     Public Sub ExitTheApp()
         ' With no list file path yet, or a path whose file is gone, there is nothing to compare
         ' against, so only Save As is offered.
-        If GlobalState.Prefix = String.Empty And listBoxBookmarks.Items.Count > 0 Then
+        If GlobalState.BookmarkFile = String.Empty And listBoxBookmarks.Items.Count > 0 Then
             If MessageBox.Show(CodeTable.Labels(CodeTable.Code22), GlobalState.Banner, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes Then
                 OnSavePlaylistAsClick(menuFileOpenDictation, New EventArgs)
             End If
         End If
-        If Not File.Exists(GlobalState.Prefix) And Not GlobalState.Prefix = String.Empty And listBoxBookmarks.Items.Count > 0 Then
+        If Not File.Exists(GlobalState.BookmarkFile) And Not GlobalState.BookmarkFile = String.Empty And listBoxBookmarks.Items.Count > 0 Then
             If MessageBox.Show(CodeTable.Labels(CodeTable.Code22), GlobalState.Banner, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes Then
                 OnSavePlaylistAsClick(menuFileOpenDictation, New EventArgs)
             End If
@@ -225,11 +225,11 @@ Partial Public Class FormMain
         ' The saved list file holds one header line, then one entry per line without the
         ' three-character display prefix. A different line count or any differing line counts as a
         ' change and offers to overwrite the file.
-        If File.Exists(GlobalState.Prefix) And listBoxBookmarks.Items.Count > 0 Then
+        If File.Exists(GlobalState.BookmarkFile) And listBoxBookmarks.Items.Count > 0 Then
             Dim s1 As String
             Dim s2 As String
             Dim saveN3 As Boolean = False
-            Using sReader1 As New StreamReader(GlobalState.Prefix)
+            Using sReader1 As New StreamReader(GlobalState.BookmarkFile)
                 Do
                     s2 = sReader1.ReadLine
                     vQ = vQ + 1
@@ -242,7 +242,7 @@ Partial Public Class FormMain
             ' - 2 = 3 matches 3 list items.
             If vQ - 2 <> listBoxBookmarks.Items.Count Then
                 If MessageBox.Show(CodeTable.Labels(CodeTable.Code8) & StringDecoder.GetString(313387380), GlobalState.Banner, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes Then
-                    Using sWriter3 As New StreamWriter(GlobalState.Prefix)
+                    Using sWriter3 As New StreamWriter(GlobalState.BookmarkFile)
                         vQ = 0
                         sWriter3.WriteLine(StringDecoder.GetString(313387372))
                         For vQ = 0 To listBoxBookmarks.Items.Count - 1
@@ -254,7 +254,7 @@ Partial Public Class FormMain
             Else
                 '保存
                 vQ = 0
-                Dim sR4 As New StreamReader(GlobalState.Prefix)
+                Dim sR4 As New StreamReader(GlobalState.BookmarkFile)
                 Try
                     ' Skips the header so that entry vQ is compared with file line vQ + 1,
                     ' stopping at the first mismatch.
@@ -271,7 +271,7 @@ Partial Public Class FormMain
                     sR4.Close()
                     If saveN3 = True Then
                         If MessageBox.Show(CodeTable.Labels(CodeTable.Code8), GlobalState.Banner, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes Then
-                            Dim sWrite5 As New StreamWriter(GlobalState.Prefix)
+                            Dim sWrite5 As New StreamWriter(GlobalState.BookmarkFile)
                             Try
                                 vQ = 0
                                 sWrite5.WriteLine(StringDecoder.GetString(313387372))
@@ -318,7 +318,7 @@ Partial Public Class FormMain
         GlobalState.Placement.FileName = folderForFile
         OpenFileDialog7.InitialDirectory = GlobalState.Placement.FileName      '文件夹的当前项设置
         OpenFileDialog7.Title = CodeTable.Labels(CodeTable.Code49)
-        OpenFileDialog7.Filter = GlobalState.DefaultLocale
+        OpenFileDialog7.Filter = GlobalState.MediaFileFilter
         If OpenFileDialog7.ShowDialog() = DialogResult.OK Then
             ' Unless ToolTipText has that value, a file failing IsExpectedTrackFile aborts the
             ' open, after optionally showing FormActivate.
@@ -332,16 +332,16 @@ Partial Public Class FormMain
                     Exit Sub
                 End If
             End If
-            GlobalState.Separator = Trim(Replace(OpenFileDialog7.FileName, StringDecoder.GetString(313387216), String.Empty))
+            GlobalState.MediaFile = Trim(Replace(OpenFileDialog7.FileName, StringDecoder.GetString(313387216), String.Empty))
             Dim fileInfo As New FileInfo(OpenFileDialog7.FileName)
             _defaultFileName = fileInfo.Name
             ' Removes the extension: "lesson.mp3" minus ".mp3" (4 characters) gives "lesson".
             _defaultFileName = _defaultFileName.Substring(0, _defaultFileName.Length - fileInfo.Extension.Length)
-            If Not GlobalState.IsInDocFolder(GlobalState.Separator) Then   '如果文件不在Doc文件夹中
+            If Not GlobalState.IsInDocFolder(GlobalState.MediaFile) Then   '如果文件不在Doc文件夹中
                 ' Dir returns an empty string when nothing matches. Files in the Doc folder skip
                 ' this existence check.
-                If Dir(Trim(GlobalState.Separator), FileAttribute.Normal) = String.Empty Then  '文件不存在
-                    MessageBox.Show(GlobalState.ErrorText & StringDecoder.GetString(313387208) & Trim(GlobalState.Separator), GlobalState.Banner)
+                If Dir(Trim(GlobalState.MediaFile), FileAttribute.Normal) = String.Empty Then  '文件不存在
+                    MessageBox.Show(GlobalState.ErrorText & StringDecoder.GetString(313387208) & Trim(GlobalState.MediaFile), GlobalState.Banner)
                     Exit Sub
                 End If
             End If
@@ -355,15 +355,15 @@ Partial Public Class FormMain
             If listBoxBookmarks.Items.Count > 0 Then listBoxBookmarks.SelectedIndex = -1
             GlobalState.Placement.FileName = My.Computer.FileSystem.GetFileInfo(OpenFileDialog7.FileName).DirectoryName
             '显示文件名到完整
-            GlobalState.Separator = Trim(GlobalState.Separator)
-            labelDictationMaterial.Text = GlobalState.Separator
+            GlobalState.MediaFile = Trim(GlobalState.MediaFile)
+            labelDictationMaterial.Text = GlobalState.MediaFile
             ' Scans back for the last marker character and compares the tail, marker included.
             ' Index 0 is never checked. If no marker is found, numericUpDownPlayingSpeed keeps its current
             ' state.
-            For charIndex = GlobalState.Separator.Length - 1 To 1 Step -1
-                folderForFile = GlobalState.Separator.Substring(charIndex, 1)
+            For charIndex = GlobalState.MediaFile.Length - 1 To 1 Step -1
+                folderForFile = GlobalState.MediaFile.Substring(charIndex, 1)
                 If folderForFile = StringDecoder.GetString(313378671) Then
-                    folderForFile = GlobalState.Separator.Substring(charIndex, GlobalState.Separator.Length - charIndex)
+                    folderForFile = GlobalState.MediaFile.Substring(charIndex, GlobalState.MediaFile.Length - charIndex)
                     Select Case folderForFile
                         Case StringDecoder.GetString(313387207), StringDecoder.GetString(313387260), StringDecoder.GetString(313387241)
                             numericUpDownPlayingSpeed.Enabled = True
@@ -377,7 +377,7 @@ Partial Public Class FormMain
             Next charIndex
             ' The result is ignored, so failing to remember the folder never stops playback.
             Call TryWriteTextFile(GlobalState.LicenseKey & StringDecoder.GetString(313387143), Path.GetDirectoryName(OpenFileDialog7.FileName))  '保存路径
-            ToPlay(GlobalState.Separator)
+            ToPlay(GlobalState.MediaFile)
         End If
         Exit Sub '跳出
 cwcw2:

@@ -99,11 +99,11 @@ GetFNSD_Err:
         _isLoaded = True
         _defaultFileName = String.Empty
         labelExpiredDate.Text = String.Empty
-        GlobalState.Prefix = String.Empty
-        GlobalState.Suffix = String.Empty
+        GlobalState.BookmarkFile = String.Empty
+        GlobalState.DictationFile = String.Empty
         _currentTrackIndex = -1
         _isPlaying = True
-        GlobalState.TimeoutSeconds = 0
+        GlobalState.StartPosition = 0
         axWindowsMediaPlayer.settings.volume = 100
         axWindowsMediaPlayer.uiMode = StringDecoder.GetString(313381340)
         axWindowsMediaPlayer.windowlessVideo = True

@@ -27,10 +27,10 @@ Module GlobalState
     Public Language As String
     Public AppName As String = ""
     Public Theme As String
-    Public Skin As String
-    Public RetryCount As Integer
-    Public TimeoutSeconds As Double
-    Public DelaySeconds As Double
+    Public SelectedBookmark As String
+    Public SelectedBookmarkIndex As Integer
+    Public StartPosition As Double
+    Public EndPosition As Double
     Public DataFolder As String
     Public BackupFolder As String
     Public ImagePath As String
@@ -51,7 +51,7 @@ Module GlobalState
     Public AboutText As String
     ''' <summary>
     ''' DefaultLimit is the only number here with a nonzero start. String fields start as Nothing
-    ''' except Blank, AppName and DefaultLocale, so Is Nothing checks differ between them.
+    ''' except Blank, AppName and MediaFileFilter, so Is Nothing checks differ between them.
     ''' </summary>
     Public DefaultLimit As Integer = 200
     Public Copyright As String
@@ -68,16 +68,16 @@ Module GlobalState
     Public ErrorText As String
     Public StatusText As String
     Public ToolTipText As String
-    Public DefaultLocale As String = ""
+    Public MediaFileFilter As String = ""
     ''' <summary>
     ''' These are structures, so a local copy is separate from the global; to change the global,
     ''' write to its fields directly.
     ''' </summary>
     Public Placement As WindowPlacementData
     Public Connection As ConnectionInfo
-    Public Prefix As String
-    Public Suffix As String
-    Public Separator As String
+    Public BookmarkFile As String
+    Public DictationFile As String
+    Public MediaFile As String
     Public Delimiter As String
     Public Terminator As String
     ''' <summary>

@@ -40,10 +40,10 @@ Public Class BookmarkTests
     <Fact>
     Public Sub ClickOnBookmark_WithoutRecording_ChangesNothing()
         AddThree()
-        GlobalState.Separator = Path.Combine(Dir, "gone.wav")
+        GlobalState.MediaFile = Path.Combine(Dir, "gone.wav")
         List.SelectedIndex = 0
         Invoke(List, "OnClick", EventArgs.Empty)
-        Assert.Equal(5.0, GlobalState.TimeoutSeconds, 6)
+        Assert.Equal(5.0, GlobalState.StartPosition, 6)
         Assert.Equal(Idle, Form.buttonRepeat.Text)
     End Sub
 
@@ -103,12 +103,12 @@ Public Class BookmarkTests
     Public Sub SaveMenu_RewritesImportedFileBesideRecording()
         AddThree()
         Form.labelDictationMaterial.Text = Wav                         ' as opening the recording leaves it
-        GlobalState.Prefix = Path.ChangeExtension(Wav, ".txt")         ' as importing this file leaves it
-        File.WriteAllText(GlobalState.Prefix, "old")
+        GlobalState.BookmarkFile = Path.ChangeExtension(Wav, ".txt")         ' as importing this file leaves it
+        File.WriteAllText(GlobalState.BookmarkFile, "old")
         WhenOpen(Function(f) f.GetType().Name = "DialogForm", Sub(f) f.Close())   ' a Save As dialog fails the test
         Form.menuBookmarkExport.PerformClick()
         Dim expected As String() = {StringDecoder.GetString(313387372)}.Concat(Rows().Select(Function(r) r.Substring(3))).ToArray()
-        Assert.Equal(expected, File.ReadAllLines(GlobalState.Prefix))
+        Assert.Equal(expected, File.ReadAllLines(GlobalState.BookmarkFile))
     End Sub
 
     <Theory>

@@ -18,8 +18,8 @@ Public MustInherit Class FormFixture
         Wav = MakeWav(Path.Combine(Dir, "lesson.wav"), 10)
         GlobalState.ToolTipText = StringDecoder.GetString(313380688)
         GlobalState.LicenseKey = Dir & Path.DirectorySeparatorChar
-        GlobalState.Prefix = String.Empty
-        GlobalState.Suffix = String.Empty
+        GlobalState.BookmarkFile = String.Empty
+        GlobalState.DictationFile = String.Empty
         ' The repeat button's idle and looping texts come from the language file's labels.
         CodeTable.Labels(CodeTable.Code52) = "Repeat"
         CodeTable.Labels(CodeTable.Code11) = "Looping"
@@ -45,9 +45,9 @@ Public MustInherit Class FormFixture
             Form.Dispose()
         End If
         GlobalState.ToolTipText = Nothing : GlobalState.LicenseKey = Nothing : GlobalState.DataFolder = Nothing
-        GlobalState.Prefix = Nothing : GlobalState.Suffix = Nothing : GlobalState.Separator = Nothing
-        GlobalState.TimeoutSeconds = 0 : GlobalState.DelaySeconds = 0 : GlobalState.Theme = Nothing
-        GlobalState.RetryCount = 0 : GlobalState.Skin = Nothing : GlobalState.IsEnabled = False
+        GlobalState.BookmarkFile = Nothing : GlobalState.DictationFile = Nothing : GlobalState.MediaFile = Nothing
+        GlobalState.StartPosition = 0 : GlobalState.EndPosition = 0 : GlobalState.Theme = Nothing
+        GlobalState.SelectedBookmarkIndex = 0 : GlobalState.SelectedBookmark = Nothing : GlobalState.IsEnabled = False
         GlobalState.Connection = Nothing : GlobalState.Placement = Nothing
         Array.Copy(_labels, CodeTable.Labels, _labels.Length)
         Directory.Delete(Dir, True)
@@ -196,8 +196,8 @@ Public Class PlayerTests
     Public Sub MarkButtons_TakePlayerPosition()
         OpenPaused()
         Mark(3.0, 6.5)
-        Assert.Equal(3.0, GlobalState.TimeoutSeconds, 6)
-        Assert.Equal(6.5, GlobalState.DelaySeconds, 6)
+        Assert.Equal(3.0, GlobalState.StartPosition, 6)
+        Assert.Equal(6.5, GlobalState.EndPosition, 6)
         Assert.True(Char.IsDigit(Form.labelStartPosition.Text(0)) And Char.IsDigit(Form.labelEndPosition.Text(0)))
     End Sub
 
@@ -215,8 +215,8 @@ Public Class PlayerTests
         OpenPaused()
         Mark(startAt, endAt)
         Click(Named(button))
-        Assert.Equal(newStart, GlobalState.TimeoutSeconds, 6)
-        Assert.Equal(newEnd, GlobalState.DelaySeconds, 6)
+        Assert.Equal(newStart, GlobalState.StartPosition, 6)
+        Assert.Equal(newEnd, GlobalState.EndPosition, 6)
     End Sub
 
     <Theory>
@@ -226,7 +226,7 @@ Public Class PlayerTests
         OpenPaused()
         Mark(2.0, 5.0)
         Click(Named(button))
-        Dim value As Double = If(box = "labelStartPosition", GlobalState.TimeoutSeconds, GlobalState.DelaySeconds)
+        Dim value As Double = If(box = "labelStartPosition", GlobalState.StartPosition, GlobalState.EndPosition)
         Assert.Equal(Invoke(Form, "FormatTime", CDec(value)), Named(box).Text)
     End Sub
 
@@ -241,8 +241,8 @@ Public Class PlayerTests
         Click(Form.buttonRepeat)
         Assert.Equal(Looping, Form.buttonRepeat.Text)
         Assert.True(Form.timerRepeat.Enabled)
-        Assert.Equal(Math.Min(startAt, endAt), GlobalState.TimeoutSeconds, 6)
-        Assert.Equal(Math.Max(startAt, endAt), GlobalState.DelaySeconds, 6)
+        Assert.Equal(Math.Min(startAt, endAt), GlobalState.StartPosition, 6)
+        Assert.Equal(Math.Max(startAt, endAt), GlobalState.EndPosition, 6)
         Assert.InRange(Position, Math.Min(startAt, endAt), Math.Min(startAt, endAt) + 0.5)
         Click(Form.buttonRepeat)
         Assert.Equal(Idle, Form.buttonRepeat.Text)
@@ -272,8 +272,8 @@ Public Class PlayerTests
         Mark(2.0, 5.0)
         Click(Form.buttonRepeat)
         Click(Form.buttonNextClip)
-        Assert.Equal(5.0, GlobalState.TimeoutSeconds, 6)
-        Assert.Equal(8.0, GlobalState.DelaySeconds, 6)
+        Assert.Equal(5.0, GlobalState.StartPosition, 6)
+        Assert.Equal(8.0, GlobalState.EndPosition, 6)
         Assert.Equal(Looping, Form.buttonRepeat.Text)
         Assert.Equal(5.0, Position, 3)
     End Sub
