@@ -78,12 +78,12 @@ Partial Public Class FormMain
         Next
         listBoxBookmarks.SelectedIndex = _currentTrackIndex
         listBoxBookmarks.Items(_currentTrackIndex) = Space(1) + StringDecoder.GetString(313387388) + Space(1) + listBoxBookmarks.Items(_currentTrackIndex).ToString.Substring(3)
-        _isActivated = True
+        _isBookmarkPlaying = True
         ToPlay(GlobalState.MediaFile)
         ' The start position is set again after ToPlay, so the segment start still holds once that
         ' call has run.
         axWindowsMediaPlayer.Ctlcontrols.currentPosition = GlobalState.StartPosition
-        ResetElapsedSeconds()
+        ResetRepeatCount()
         timerRepeat.Enabled = True
     End Sub
     Private Sub OnPlaylistMouseUp(sender As Object, e As MouseEventArgs)
@@ -121,24 +121,24 @@ Partial Public Class FormMain
             End If
         End If
     End Sub
-    Private Sub ResetElapsedSeconds()
-        ' The elapsed counter restarts at 1, not 0.
-        _elapsedSeconds = 1
-        labelShowRepeatTimes.Text = _elapsedSeconds.ToString
+    Private Sub ResetRepeatCount()
+        ' The repeat count restarts at 1, not 0.
+        _repeatCount = 1
+        labelShowRepeatTimes.Text = _repeatCount.ToString
     End Sub
     Private Sub OnStopClick(sender As Object, e As EventArgs)
         ' A play button Tag of 2 marks the playing state. Stopping sets it back to 1 and returns
         ' the bar to the panel's left edge.
         If buttonPlay.Tag = 2 Then
-            _pendingTrack = StringDecoder.GetString(313382550)
+            _stopRequest = StringDecoder.GetString(313382550)
             axWindowsMediaPlayer.Ctlcontrols.stop()
             buttonPlay.Tag = 1
             labelProgressTop.Left = labelProgressBack.Left
         End If
     End Sub
     Private Sub OnSliderMouseMove(sender As Object, e As MouseEventArgs)
-        If _isEndMarked Then
-            Dim delta As Integer = _endPoint.X - e.X
+        If _isDragging Then
+            Dim delta As Integer = _dragStart.X - e.X
             ' The bar moves only while its left edge is inside the panel, and it is then clamped
             ' back to the range from panel.Left to panel.Left + Width.
             If labelProgressTop.Left >= labelProgressBack.Left And labelProgressTop.Left <= labelProgressBack.Left + labelProgressBack.Width Then
@@ -154,7 +154,7 @@ Partial Public Class FormMain
     End Sub
     Private Sub OnSliderMouseUp(sender As Object, e As MouseEventArgs)
         On Error Resume Next
-        _isEndMarked = False
+        _isDragging = False
         ' This maps the slider offset linearly onto the media duration. For example, with a
         ' 400-pixel panel, the bar 100 pixels in, and a 200-second track, the position becomes 50
         ' seconds. Errors, such as having no current media, are ignored.
@@ -314,10 +314,10 @@ Partial Public Class FormMain
     End Sub
     Public Sub LanguageUIReadFile(ByVal UILlan_Str As String)
         On Error GoTo ERRORHAPPEND
-        _endText = Application.StartupPath + StringDecoder.GetString(313387956) + UILlan_Str + StringDecoder.GetString(313387993)
+        _languageFilePath = Application.StartupPath + StringDecoder.GetString(313387956) + UILlan_Str + StringDecoder.GetString(313387993)
         Dim i As Integer
         i = 1
-        Dim filepath As New System.IO.StreamReader(_endText, System.Text.Encoding.Unicode)
+        Dim filepath As New System.IO.StreamReader(_languageFilePath, System.Text.Encoding.Unicode)
         ' Lines fill Labels from index 1 onward. Peek returns -1 at end of file, so reading also
         ' stops early at a NUL character.
         While filepath.Peek() > 0
@@ -476,8 +476,8 @@ ERRORHAPPEND:
         End If
     End Sub
     Private Sub OnVolumeChanged(sender As Object, e As EventArgs)
-        ' Volume changes are ignored while _isAdsVisible is False.
-        If _isAdsVisible = False Then Exit Sub
+        ' Volume changes are ignored while _isLoadFinished is False.
+        If _isLoadFinished = False Then Exit Sub
         ' Each step of the control is worth 10 volume units, so a value of 10 gives the player's
         ' full 100.
         axWindowsMediaPlayer.settings.volume = Convert.ToInt32(numericUpDownVolume.Value * 10)
@@ -487,9 +487,9 @@ ERRORHAPPEND:
             textBoxDictation.Visible = False
             buttonSaveDictation.Enabled = False
             buttonOpenDictation.Enabled = False
-            ' _isLoaded mirrors the text box visibility. The lyric timers run only while the box
+            ' _isDictationVisible mirrors the text box visibility. The lyric timers run only while the box
             ' is shown.
-            _isLoaded = textBoxDictation.Visible
+            _isDictationVisible = textBoxDictation.Visible
             labelTextBoxDictationVisible.Text = StringDecoder.GetString(313387971)
             panelDictation.Height = 32
             ' The form height shrinks or grows by the text box height, so both branches must use
@@ -499,7 +499,7 @@ ERRORHAPPEND:
             textBoxDictation.Visible = True
             buttonSaveDictation.Enabled = True
             buttonOpenDictation.Enabled = True
-            _isLoaded = textBoxDictation.Visible
+            _isDictationVisible = textBoxDictation.Visible
             labelTextBoxDictationVisible.Text = StringDecoder.GetString(313384216)
             panelDictation.Height = 199
             Me.Height = Me.Height + textBoxDictation.Height

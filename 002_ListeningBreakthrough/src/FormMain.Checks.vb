@@ -272,15 +272,15 @@ L0:
 
     Private Sub OnPlayStateChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
         If axWindowsMediaPlayer.playState = WMPPlayState.wmppsStopped Then
-            If buttonRepeat.Text = StringDecoder.GetString(313387335) & CodeTable.Labels(CInt(CodeTable.Code11)) And Not (_pendingTrack = StringDecoder.GetString(313382550)) Then
+            If buttonRepeat.Text = StringDecoder.GetString(313387335) & CodeTable.Labels(CInt(CodeTable.Code11)) And Not (_stopRequest = StringDecoder.GetString(313382550)) Then
                 axWindowsMediaPlayer.Ctlcontrols.currentPosition = GlobalState.StartPosition
                 axWindowsMediaPlayer.settings.rate = CDbl(1 + numericUpDownPlayingSpeed.Value / 10)
                 axWindowsMediaPlayer.Ctlcontrols.play()
-                _elapsedSeconds += 1
-                labelShowRepeatTimes.Text = _elapsedSeconds.ToString()
+                _repeatCount += 1
+                labelShowRepeatTimes.Text = _repeatCount.ToString()
                 Return
             End If
-            _pendingTrack = String.Empty
+            _stopRequest = String.Empty
             buttonPlay.Tag = 1
             timerProgressTop.Enabled = False
             labelProgressTop.Left = labelProgressBack.Left

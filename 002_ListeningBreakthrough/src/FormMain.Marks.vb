@@ -36,43 +36,43 @@ Partial Public Class FormMain
                 ' The row must be selected first because listBoxBookmarks.Text returns the selected
                 ' item's text.
                 listBoxBookmarks.SelectedIndex = _currentTrackIndex
-                ' _activationKey is reused here as scratch space for the row's text.
-                _activationKey = listBoxBookmarks.Text
+                ' _rowText holds the row's text while it is rebuilt.
+                _rowText = listBoxBookmarks.Text
                 Dim all As Boolean
                 ' The first three characters are a marker prefix: either the decoded marker
                 ' between two spaces, or three spaces. The marker is kept when the row is rebuilt.
-                If _activationKey.Substring(0, 3) = Space(1) + StringDecoder.GetString(313387388) + Space(1) Then
+                If _rowText.Substring(0, 3) = Space(1) + StringDecoder.GetString(313387388) + Space(1) Then
                     all = True
                 Else
                     all = False
                 End If
                 ' Everything from index 24 onward is kept as the row's tail and appended after the
                 ' new times. Rows of 24 characters or fewer are rebuilt with no tail.
-                If _activationKey.Length > 24 Then
-                    _activationKey = _activationKey.Substring(24)
+                If _rowText.Length > 24 Then
+                    _rowText = _rowText.Substring(24)
                     If all = True Then
-                        ' When _isActivated is False, the boxes change but the list row keeps its
+                        ' When _isBookmarkPlaying is False, the boxes change but the list row keeps its
                         ' old times.
-                        If _isActivated = True Then
+                        If _isBookmarkPlaying = True Then
 
-                            listBoxBookmarks.Items(_currentTrackIndex) = Space(1) + StringDecoder.GetString(313387388) + Space(1) + labelStartPosition.Text + StringDecoder.GetString(313379635) + labelEndPosition.Text + _activationKey
+                            listBoxBookmarks.Items(_currentTrackIndex) = Space(1) + StringDecoder.GetString(313387388) + Space(1) + labelStartPosition.Text + StringDecoder.GetString(313379635) + labelEndPosition.Text + _rowText
 
                         End If
                     Else
-                        If _isActivated = True Then
-                            listBoxBookmarks.Items(_currentTrackIndex) = Space(3) + labelStartPosition.Text + StringDecoder.GetString(313379635) + labelEndPosition.Text + _activationKey
+                        If _isBookmarkPlaying = True Then
+                            listBoxBookmarks.Items(_currentTrackIndex) = Space(3) + labelStartPosition.Text + StringDecoder.GetString(313379635) + labelEndPosition.Text + _rowText
 
                         End If
 
                     End If
                 Else
                     If all = True Then
-                        If _isActivated = True Then
+                        If _isBookmarkPlaying = True Then
                             listBoxBookmarks.Items(_currentTrackIndex) = Space(1) + StringDecoder.GetString(313387388) + Space(1) + labelStartPosition.Text + StringDecoder.GetString(313379635) + labelEndPosition.Text
 
                         End If
                     Else
-                        If _isActivated = True Then
+                        If _isBookmarkPlaying = True Then
                             listBoxBookmarks.Items(_currentTrackIndex) = Space(3) + labelStartPosition.Text + StringDecoder.GetString(313379635) + labelEndPosition.Text
 
                         End If
@@ -124,36 +124,36 @@ Partial Public Class FormMain
 
             If IsNumeric(labelStartPosition.Text.Substring(0, 1)) And IsNumeric(labelEndPosition.Text.Substring(0, 1)) And buttonRepeat.Text = StringDecoder.GetString(313387335) + CodeTable.Labels(CodeTable.Code11) AndAlso _currentTrackIndex > -1 Then
                 listBoxBookmarks.SelectedIndex = _currentTrackIndex
-                _activationKey = listBoxBookmarks.Text
+                _rowText = listBoxBookmarks.Text
                 Dim all As Boolean
-                If _activationKey.Substring(0, 3) = Space(1) + StringDecoder.GetString(313387388) + Space(1) Then
+                If _rowText.Substring(0, 3) = Space(1) + StringDecoder.GetString(313387388) + Space(1) Then
                     all = True
                 Else
                     all = False
                 End If
-                If _activationKey.Length > 24 Then
-                    _activationKey = _activationKey.Substring(24)
+                If _rowText.Length > 24 Then
+                    _rowText = _rowText.Substring(24)
                     If all = True Then
-                        If _isActivated = True Then
+                        If _isBookmarkPlaying = True Then
 
-                            listBoxBookmarks.Items(_currentTrackIndex) = Space(1) + StringDecoder.GetString(313387388) + Space(1) + labelStartPosition.Text + StringDecoder.GetString(313379635) + labelEndPosition.Text + _activationKey
+                            listBoxBookmarks.Items(_currentTrackIndex) = Space(1) + StringDecoder.GetString(313387388) + Space(1) + labelStartPosition.Text + StringDecoder.GetString(313379635) + labelEndPosition.Text + _rowText
 
                         End If
                     Else
-                        If _isActivated = True Then
-                            listBoxBookmarks.Items(_currentTrackIndex) = Space(3) + labelStartPosition.Text + StringDecoder.GetString(313379635) + labelEndPosition.Text + _activationKey
+                        If _isBookmarkPlaying = True Then
+                            listBoxBookmarks.Items(_currentTrackIndex) = Space(3) + labelStartPosition.Text + StringDecoder.GetString(313379635) + labelEndPosition.Text + _rowText
 
                         End If
 
                     End If
                 Else
                     If all = True Then
-                        If _isActivated = True Then
+                        If _isBookmarkPlaying = True Then
                             listBoxBookmarks.Items(_currentTrackIndex) = Space(1) + StringDecoder.GetString(313387388) + Space(1) + labelStartPosition.Text + StringDecoder.GetString(313379635) + labelEndPosition.Text
 
                         End If
                     Else
-                        If _isActivated = True Then
+                        If _isBookmarkPlaying = True Then
                             listBoxBookmarks.Items(_currentTrackIndex) = Space(3) + labelStartPosition.Text + StringDecoder.GetString(313379635) + labelEndPosition.Text
 
                         End If
@@ -208,36 +208,36 @@ Partial Public Class FormMain
             ' The row-rewrite rules are the same as in RetractStart.
             If IsNumeric(labelStartPosition.Text.Substring(0, 1)) And IsNumeric(labelEndPosition.Text.Substring(0, 1)) And buttonRepeat.Text = StringDecoder.GetString(313387335) + CodeTable.Labels(CodeTable.Code11) AndAlso _currentTrackIndex > -1 Then
                 listBoxBookmarks.SelectedIndex = _currentTrackIndex
-                _activationKey = listBoxBookmarks.Text
+                _rowText = listBoxBookmarks.Text
                 Dim all As Boolean
-                If _activationKey.Substring(0, 3) = Space(1) + StringDecoder.GetString(313387388) + Space(1) Then
+                If _rowText.Substring(0, 3) = Space(1) + StringDecoder.GetString(313387388) + Space(1) Then
                     all = True
                 Else
                     all = False
                 End If
-                If _activationKey.Length > 24 Then
-                    _activationKey = _activationKey.Substring(24)
+                If _rowText.Length > 24 Then
+                    _rowText = _rowText.Substring(24)
                     If all = True Then
-                        If _isActivated = True Then
+                        If _isBookmarkPlaying = True Then
 
-                            listBoxBookmarks.Items(_currentTrackIndex) = Space(1) + StringDecoder.GetString(313387388) + Space(1) + labelStartPosition.Text + StringDecoder.GetString(313379635) + labelEndPosition.Text + _activationKey
+                            listBoxBookmarks.Items(_currentTrackIndex) = Space(1) + StringDecoder.GetString(313387388) + Space(1) + labelStartPosition.Text + StringDecoder.GetString(313379635) + labelEndPosition.Text + _rowText
 
                         End If
                     Else
-                        If _isActivated = True Then
-                            listBoxBookmarks.Items(_currentTrackIndex) = Space(3) + labelStartPosition.Text + StringDecoder.GetString(313379635) + labelEndPosition.Text + _activationKey
+                        If _isBookmarkPlaying = True Then
+                            listBoxBookmarks.Items(_currentTrackIndex) = Space(3) + labelStartPosition.Text + StringDecoder.GetString(313379635) + labelEndPosition.Text + _rowText
 
                         End If
 
                     End If
                 Else
                     If all = True Then
-                        If _isActivated = True Then
+                        If _isBookmarkPlaying = True Then
                             listBoxBookmarks.Items(_currentTrackIndex) = Space(1) + StringDecoder.GetString(313387388) + Space(1) + labelStartPosition.Text + StringDecoder.GetString(313379635) + labelEndPosition.Text
 
                         End If
                     Else
-                        If _isActivated = True Then
+                        If _isBookmarkPlaying = True Then
                             listBoxBookmarks.Items(_currentTrackIndex) = Space(3) + labelStartPosition.Text + StringDecoder.GetString(313379635) + labelEndPosition.Text
 
                         End If
@@ -277,36 +277,36 @@ Partial Public Class FormMain
             ' The row-rewrite rules are the same as in RetractStart.
             If IsNumeric(labelStartPosition.Text.Substring(0, 1)) And IsNumeric(labelEndPosition.Text.Substring(0, 1)) And buttonRepeat.Text = StringDecoder.GetString(313387335) + CodeTable.Labels(CodeTable.Code11) AndAlso _currentTrackIndex > -1 Then
                 listBoxBookmarks.SelectedIndex = _currentTrackIndex
-                _activationKey = listBoxBookmarks.Text
+                _rowText = listBoxBookmarks.Text
                 Dim all As Boolean
-                If _activationKey.Substring(0, 3) = Space(1) + StringDecoder.GetString(313387388) + Space(1) Then
+                If _rowText.Substring(0, 3) = Space(1) + StringDecoder.GetString(313387388) + Space(1) Then
                     all = True
                 Else
                     all = False
                 End If
-                If _activationKey.Length > 24 Then
-                    _activationKey = _activationKey.Substring(24)
+                If _rowText.Length > 24 Then
+                    _rowText = _rowText.Substring(24)
                     If all = True Then
-                        If _isActivated = True Then
+                        If _isBookmarkPlaying = True Then
 
-                            listBoxBookmarks.Items(_currentTrackIndex) = Space(1) + StringDecoder.GetString(313387388) + Space(1) + labelStartPosition.Text + StringDecoder.GetString(313379635) + labelEndPosition.Text + _activationKey
+                            listBoxBookmarks.Items(_currentTrackIndex) = Space(1) + StringDecoder.GetString(313387388) + Space(1) + labelStartPosition.Text + StringDecoder.GetString(313379635) + labelEndPosition.Text + _rowText
 
                         End If
                     Else
-                        If _isActivated = True Then
-                            listBoxBookmarks.Items(_currentTrackIndex) = Space(3) + labelStartPosition.Text + StringDecoder.GetString(313379635) + labelEndPosition.Text + _activationKey
+                        If _isBookmarkPlaying = True Then
+                            listBoxBookmarks.Items(_currentTrackIndex) = Space(3) + labelStartPosition.Text + StringDecoder.GetString(313379635) + labelEndPosition.Text + _rowText
 
                         End If
 
                     End If
                 Else
                     If all = True Then
-                        If _isActivated = True Then
+                        If _isBookmarkPlaying = True Then
                             listBoxBookmarks.Items(_currentTrackIndex) = Space(1) + StringDecoder.GetString(313387388) + Space(1) + labelStartPosition.Text + StringDecoder.GetString(313379635) + labelEndPosition.Text
 
                         End If
                     Else
-                        If _isActivated = True Then
+                        If _isBookmarkPlaying = True Then
                             listBoxBookmarks.Items(_currentTrackIndex) = Space(3) + labelStartPosition.Text + StringDecoder.GetString(313379635) + labelEndPosition.Text
 
                         End If
@@ -471,40 +471,40 @@ Partial Public Class FormMain
     ''' remainder 125.4, minutes 2, seconds 5.4, tenths 4.
     ''' </summary>
     Private Function FormatTime(ByVal strTime As Decimal) As String
-        _fileSizeBytes = Convert.ToInt64(Int(strTime / 3600))
-        _dictationPath = CStr(_fileSizeBytes)
-        _dictationPath = StringDecoder.GetString(313377947) + _dictationPath
+        _hours = Convert.ToInt64(Int(strTime / 3600))
+        _hoursText = CStr(_hours)
+        _hoursText = StringDecoder.GetString(313377947) + _hoursText
         ' Only the last two characters are kept, so the field is always two wide. At 100 hours or
         ' more the leading digits are lost: 100 shows as 00.
-        _dictationPath = _dictationPath.Substring(_dictationPath.Length - 2, 2)
+        _hoursText = _hoursText.Substring(_hoursText.Length - 2, 2)
 
 
-        strTime = strTime - _fileSizeBytes * 3600
+        strTime = strTime - _hours * 3600
 
-        _elapsedTicks = Convert.ToInt64(Int(strTime / 60))
-        _materialName = CStr(_elapsedTicks)
-        _materialName = StringDecoder.GetString(313377947) + _materialName
-        _materialName = _materialName.Substring(_materialName.Length - 2, 2)
+        _minutes = Convert.ToInt64(Int(strTime / 60))
+        _minutesText = CStr(_minutes)
+        _minutesText = StringDecoder.GetString(313377947) + _minutesText
+        _minutesText = _minutesText.Substring(_minutesText.Length - 2, 2)
 
         ' Seconds are taken with Mod on the Decimal, so any fraction survives into the text split
         ' below, written with a period whatever the locale.
         _seconds = strTime Mod 60
-        _downloadUrl = _seconds.ToString(Globalization.CultureInfo.InvariantCulture)
-        Dim dotIndex As Integer = _downloadUrl.IndexOf(StringDecoder.GetString(313378671))
+        _secondsText = _seconds.ToString(Globalization.CultureInfo.InvariantCulture)
+        Dim dotIndex As Integer = _secondsText.IndexOf(StringDecoder.GetString(313378671))
         If (dotIndex > -1) Then
             ' The split uses a literal period.
-            _bookmarkLabels = _downloadUrl.Split(".")
+            _secondsParts = _secondsText.Split(".")
         Else
-            _bookmarkLabels(0) = _downloadUrl
-            _bookmarkLabels(1) = StringDecoder.GetString(313377947)
+            _secondsParts(0) = _secondsText
+            _secondsParts(1) = StringDecoder.GetString(313377947)
         End If
-        _bookmarkLabels(0) = StringDecoder.GetString(313377947) + _bookmarkLabels(0)
-        _bookmarkLabels(0) = _bookmarkLabels(0).Substring(_bookmarkLabels(0).Length - 2, 2)
+        _secondsParts(0) = StringDecoder.GetString(313377947) + _secondsParts(0)
+        _secondsParts(0) = _secondsParts(0).Substring(_secondsParts(0).Length - 2, 2)
         ' The appended text guarantees at least one character. Only the first fractional digit is
         ' kept, truncated rather than rounded: 5.47 gives 4.
-        _bookmarkLabels(1) = _bookmarkLabels(1) + StringDecoder.GetString(313378010)
-        _bookmarkLabels(1) = _bookmarkLabels(1).Substring(0, 1)
-        FormatTime = _dictationPath + StringDecoder.GetString(313380482) + _materialName + StringDecoder.GetString(313380482) + _bookmarkLabels(0) + StringDecoder.GetString(313378671) + _bookmarkLabels(1)
+        _secondsParts(1) = _secondsParts(1) + StringDecoder.GetString(313378010)
+        _secondsParts(1) = _secondsParts(1).Substring(0, 1)
+        FormatTime = _hoursText + StringDecoder.GetString(313380482) + _minutesText + StringDecoder.GetString(313380482) + _secondsParts(0) + StringDecoder.GetString(313378671) + _secondsParts(1)
     End Function
     ''' <summary>
     ''' Expects the fixed layout that FormatTime produces: hours at positions 0-1, minutes at 3-4,

@@ -5,7 +5,7 @@ Partial Public Class FormMain
     ''' Grabbing the bar starts the drag that OnSliderMouseMove follows and OnSliderMouseUp ends.
     ''' </summary>
     Private Sub OnSliderGrab(sender As Object, e As MouseEventArgs)
-        _isEndMarked = True
-        _endPoint = e.Location
+        _isDragging = True
+        _dragStart = e.Location
     End Sub
 End Class

@@ -93,7 +93,7 @@ Partial Public Class FormMain
             GlobalState.StartPosition = axWindowsMediaPlayer.Ctlcontrols.currentPosition
             labelStartPosition.Text = FormatTime(CDec(GlobalState.StartPosition))
             '同步
-            If IsNumeric(labelStartPosition.Text.Substring(0, 1)) And IsNumeric(labelEndPosition.Text.Substring(0, 1)) = True And buttonRepeat.Text = StringDecoder.GetString(313387335) & CodeTable.Labels(CodeTable.Code11) AndAlso _currentTrackIndex > -1 AndAlso _isActivated = True Then
+            If IsNumeric(labelStartPosition.Text.Substring(0, 1)) And IsNumeric(labelEndPosition.Text.Substring(0, 1)) = True And buttonRepeat.Text = StringDecoder.GetString(313387335) & CodeTable.Labels(CodeTable.Code11) AndAlso _currentTrackIndex > -1 AndAlso _isBookmarkPlaying = True Then
                 listBoxBookmarks.SelectedIndex = _currentTrackIndex   '同步
                 ' Saving drops the first three characters of each entry with Substring(3), so the
                 ' times must start after that prefix.
@@ -106,7 +106,7 @@ Partial Public Class FormMain
             GlobalState.EndPosition = axWindowsMediaPlayer.Ctlcontrols.currentPosition
             labelEndPosition.Text = FormatTime(CDec(GlobalState.EndPosition))
             '同步
-            If IsNumeric(labelStartPosition.Text.Substring(0, 1)) And IsNumeric(labelEndPosition.Text.Substring(0, 1)) = True And buttonRepeat.Text = StringDecoder.GetString(313387335) & CodeTable.Labels(CodeTable.Code11) AndAlso _currentTrackIndex > -1 AndAlso _isActivated = True Then
+            If IsNumeric(labelStartPosition.Text.Substring(0, 1)) And IsNumeric(labelEndPosition.Text.Substring(0, 1)) = True And buttonRepeat.Text = StringDecoder.GetString(313387335) & CodeTable.Labels(CodeTable.Code11) AndAlso _currentTrackIndex > -1 AndAlso _isBookmarkPlaying = True Then
                 listBoxBookmarks.SelectedIndex = _currentTrackIndex   '同步
                 listBoxBookmarks.Items(_currentTrackIndex) = Space(1) & StringDecoder.GetString(313387388) & Space(1) & labelStartPosition.Text & StringDecoder.GetString(313379635) & labelEndPosition.Text '内容
             End If
@@ -117,14 +117,14 @@ Partial Public Class FormMain
         '再听
         If axWindowsMediaPlayer.Ctlcontrols.currentPosition >= GlobalState.EndPosition Then
             '重复
-            _elapsedSeconds = _elapsedSeconds + 1
+            _repeatCount = _repeatCount + 1
             ' 0 means repeat without limit. With "3", passes 1 to 3 seek back, so the segment
             ' plays 4 times, and pass 4 hands off to OnPlayToggleClick, which switches the button
             ' back to its idle label.
-            If CInt(comboBoxRepeatTimes.Text) > 0 And _elapsedSeconds > CInt(comboBoxRepeatTimes.Text) Then
+            If CInt(comboBoxRepeatTimes.Text) > 0 And _repeatCount > CInt(comboBoxRepeatTimes.Text) Then
                 OnPlayToggleClick(buttonRepeat, New EventArgs)
             Else
-                labelShowRepeatTimes.Text = _elapsedSeconds.ToString
+                labelShowRepeatTimes.Text = _repeatCount.ToString
                 ' Seeking back puts the position below the end mark, so each pass is counted only
                 ' once.
                 axWindowsMediaPlayer.Ctlcontrols.currentPosition = GlobalState.StartPosition
@@ -150,9 +150,9 @@ Partial Public Class FormMain
             ' Marks set in the wrong order are swapped, so 12.5 and 4.0 become start 4.0 and end
             ' 12.5. OnPlaybackTick relies on start < end.
             If GlobalState.StartPosition > GlobalState.EndPosition Then
-                _positionSeconds = GlobalState.StartPosition
+                _swapSeconds = GlobalState.StartPosition
                 GlobalState.StartPosition = GlobalState.EndPosition
-                GlobalState.EndPosition = _positionSeconds
+                GlobalState.EndPosition = _swapSeconds
                 labelStartPosition.Text = FormatTime(CDec(GlobalState.StartPosition))
                 labelEndPosition.Text = FormatTime(CDec(GlobalState.EndPosition))
             End If
@@ -162,7 +162,7 @@ Partial Public Class FormMain
                 buttonRepeat.Text = StringDecoder.GetString(313387335) & CodeTable.Labels(CodeTable.Code11)
                 axWindowsMediaPlayer.Ctlcontrols.currentPosition = GlobalState.StartPosition
                 ' The repeat count restarts from zero for each new loop.
-                ResetElapsedSeconds()
+                ResetRepeatCount()
                 timerRepeat.Enabled = True
             Else
                 buttonRepeat.Text = StringDecoder.GetString(313387335) & CodeTable.Labels(CodeTable.Code52)
@@ -172,9 +172,9 @@ Partial Public Class FormMain
         '-
         If axWindowsMediaPlayer.playState = WMPLib.WMPPlayState.wmppsStopped And File.Exists(GlobalState.MediaFile) = True Then
             If GlobalState.StartPosition > GlobalState.EndPosition Then
-                _positionSeconds = GlobalState.StartPosition
+                _swapSeconds = GlobalState.StartPosition
                 GlobalState.StartPosition = GlobalState.EndPosition
-                GlobalState.EndPosition = _positionSeconds
+                GlobalState.EndPosition = _swapSeconds
                 labelStartPosition.Text = FormatTime(CDec(GlobalState.StartPosition))
                 labelEndPosition.Text = FormatTime(CDec(GlobalState.EndPosition))
             End If
@@ -182,7 +182,7 @@ Partial Public Class FormMain
                 buttonRepeat.Text = StringDecoder.GetString(313387335) & CodeTable.Labels(CodeTable.Code11)
                 ToPlay(GlobalState.MediaFile)
                 axWindowsMediaPlayer.Ctlcontrols.currentPosition = GlobalState.StartPosition
-                ResetElapsedSeconds()
+                ResetRepeatCount()
                 timerRepeat.Enabled = True
             Else
                 buttonRepeat.Text = StringDecoder.GetString(313387335) & CodeTable.Labels(CodeTable.Code52)
@@ -198,7 +198,7 @@ Partial Public Class FormMain
             Next kk3
         Else
             ' Cleared so the marker ticks stop rewriting list entries until it is set again.
-            _isActivated = False
+            _isBookmarkPlaying = False
             buttonRepeat.BackColor = System.Drawing.Color.Blue
             buttonRepeat.ForeColor = System.Drawing.Color.Yellow
         End If
@@ -421,15 +421,15 @@ cwcw3:
         My.Forms.FormDownloadDictationMaterial.Show()
     End Sub
     Private Sub OnPaintPendingLayout(ByVal e As Object, ByVal s As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
-        ' _isPlaying marks a pending layout. Resize skips layout while it is set, and the next
+        ' _isLayoutPending marks a pending layout. Resize skips layout while it is set, and the next
         ' Paint lays out once and clears it.
-        If _isPlaying = True Then
+        If _isLayoutPending = True Then
             LayoutControls()
-            _isPlaying = False
+            _isLayoutPending = False
         End If
     End Sub
     Private Sub OnResizeLayout(ByVal e As Object, ByVal s As System.EventArgs) Handles Me.Resize
-        If _isPlaying = True Then Exit Sub
+        If _isLayoutPending = True Then Exit Sub
         LayoutControls()
     End Sub
     Private Sub LayoutControls()

@@ -95,14 +95,14 @@ GetFNSD_Err:
 
         My.Forms.FormActivate.SetActivatedDatFilePaths()
 
-        _isAdsVisible = False
-        _isLoaded = True
+        _isLoadFinished = False
+        _isDictationVisible = True
         _defaultFileName = String.Empty
         labelExpiredDate.Text = String.Empty
         GlobalState.BookmarkFile = String.Empty
         GlobalState.DictationFile = String.Empty
         _currentTrackIndex = -1
-        _isPlaying = True
+        _isLayoutPending = True
         GlobalState.StartPosition = 0
         axWindowsMediaPlayer.settings.volume = 100
         axWindowsMediaPlayer.uiMode = StringDecoder.GetString(313381340)
@@ -206,7 +206,7 @@ GetFNSD_Err:
 
         LanguageUIReadFile(GlobalState.BackupFolder)
 
-        _pendingTrack = String.Empty
+        _stopRequest = String.Empty
         If GlobalState.ToolTipText = StringDecoder.GetString(313380688) Then
             menuHelpFreeActivate.Enabled = False
             ' ServerAddress must be at least 18 characters long, or Substring throws.
@@ -232,7 +232,7 @@ GetFNSD_Err:
 
         ' The flag stays False while loading and is set only at the end. Both timers are
         ' started after all state is set, so their ticks never see a partly set up form.
-        _isAdsVisible = True
+        _isLoadFinished = True
 
         timerAfterLoad.Enabled = True
         timerAdsCheck.Enabled = True

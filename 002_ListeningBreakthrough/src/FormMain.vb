@@ -95,36 +95,36 @@ Partial Public Class FormMain
     Dim _rsaProvider As System.Security.Cryptography.RSACryptoServiceProvider
     Dim _rsaSignatureDeformatter As System.Security.Cryptography.RSAPKCS1SignatureDeformatter
     Dim _sha1Hasher As System.Security.Cryptography.SHA1Managed
-    Dim _positionSeconds As Double
-    Dim _fileSizeBytes As Long
-    Dim _dictationPath As String
-    Dim _elapsedTicks As Long
-    Dim _materialName As String
+    Dim _swapSeconds As Double
+    Dim _hours As Long
+    Dim _hoursText As String
+    Dim _minutes As Long
+    Dim _minutesText As String
     Dim _seconds As Decimal
-    Dim _downloadUrl As String
+    Dim _secondsText As String
     ''' <summary>
-    ''' The upper bound is 2, so this holds three labels, indexed 0 to 2.
+    ''' The upper bound is 2, so this holds three parts, indexed 0 to 2.
     ''' </summary>
-    Dim _bookmarkLabels() As String = New String(2) {}
+    Dim _secondsParts() As String = New String(2) {}
     ''' <summary>
     ''' VB array bounds are inclusive, so this holds 1001 notes, indexed 0 to 1000.
     ''' </summary>
     Dim _bookmarkNotes() As String = New String(1000) {}
     Dim _currentTrackIndex As Integer
-    Dim _isPlaying As Boolean
+    Dim _isLayoutPending As Boolean
     Dim _defaultFileName As String
-    Dim _activationKey As String
-    Dim _isActivated As Boolean
-    Dim _elapsedSeconds As Long
+    Dim _rowText As String
+    Dim _isBookmarkPlaying As Boolean
+    Dim _repeatCount As Long
     Dim _isStartMarked As Boolean = False
     Dim _startPoint As System.Drawing.Point
-    Dim _isEndMarked As Boolean = False
-    Dim _endPoint As System.Drawing.Point
+    Dim _isDragging As Boolean = False
+    Dim _dragStart As System.Drawing.Point
     Dim _isRepeating As Boolean
-    Dim _pendingTrack As String
-    Dim _endText As String
-    Dim _isAdsVisible As Boolean
-    Dim _isLoaded As Boolean
+    Dim _stopRequest As String
+    Dim _languageFilePath As String
+    Dim _isLoadFinished As Boolean
+    Dim _isDictationVisible As Boolean
     Dim _lastDefaultText As String
 #End Region
 

@@ -97,12 +97,12 @@ Public Class FormsTests
     <Fact>
     Public Sub Resize_WhileALayoutIsPending_LeavesItToTheNextPaint()
         Using main As New FormMain(), bmp As New Bitmap(1, 1), g = Graphics.FromImage(bmp)
-            UiKit.SetField(main, "_isPlaying", True)
+            UiKit.SetField(main, "_isLayoutPending", True)
             main.Size = New Size(800, 600)
             Assert.NotEqual(main.Width, main.groupBoxBookmark.Right)
             UiKit.Raise(main, "OnPaint", New PaintEventArgs(g, New Rectangle(0, 0, 1, 1)))
             AssertLaidOut(main)
-            Assert.False(CBool(UiKit.GetField(main, "_isPlaying")))
+            Assert.False(CBool(UiKit.GetField(main, "_isLayoutPending")))
         End Using
     End Sub
 

@@ -28,8 +28,8 @@ Public MustInherit Class FormFixture
         Invoke(Form, "InitializePaths")
         Invoke(Form, "PopulateItemList")
         SetField(Form, "_currentTrackIndex", -1)
-        SetField(Form, "_pendingTrack", String.Empty)
-        SetField(Form, "_isAdsVisible", True)
+        SetField(Form, "_stopRequest", String.Empty)
+        SetField(Form, "_isLoadFinished", True)
         Form.buttonRepeat.Text = Idle
     End Sub
 
@@ -156,7 +156,7 @@ Public Class PlayerTests
     <InlineData(True, 30)>
     <InlineData(False, 50)>
     Public Sub VolumeBox_SetsVolumeOnlyAfterLoad(ByVal loaded As Boolean, ByVal expected As Integer)
-        SetField(Form, "_isAdsVisible", loaded)
+        SetField(Form, "_isLoadFinished", loaded)
         Player.settings.volume = 50
         Form.numericUpDownVolume.Value = 3
         Assert.Equal(expected, Player.settings.volume)
@@ -257,7 +257,7 @@ Public Class PlayerTests
         OpenPaused()
         Mark(2.0, 5.0)
         Click(Form.buttonRepeat)
-        If countReached Then SetField(Form, "_elapsedSeconds", CLng(CInt(Form.comboBoxRepeatTimes.Text)))
+        If countReached Then SetField(Form, "_repeatCount", CLng(CInt(Form.comboBoxRepeatTimes.Text)))
         Position = 5.0
         Invoke(Form.timerRepeat, "OnTick", EventArgs.Empty)
         Assert.Equal(Not countReached, Form.timerRepeat.Enabled)
