@@ -41,7 +41,7 @@ Partial Public Class FormMain
             _currentTrackIndex = -1
         End If
     End Sub
-    Private Sub OnOptionsClick2(sender As Object, e As EventArgs)
+    Private Sub OnAddNoteClick(sender As Object, e As EventArgs)
         FormAddNote.ShowDialog()
     End Sub
     Private Sub PlaySelectedTrack(sender As Object, e As EventArgs)
@@ -334,17 +334,17 @@ Partial Public Class FormMain
         File.WriteAllText(GlobalState.LicenseKey + StringDecoder.GetString(313381073), UILlan_Str, System.Text.Encoding.Unicode)
 ERRORHAPPEND:
     End Sub
-    Private Sub OnLanguageOption1Click(sender As Object, e As EventArgs)
+    Private Sub OnLanguageEnglishClick(sender As Object, e As EventArgs)
         ' The sender's ToString text is used as the language file name.
         LanguageUIReadFile(sender.ToString)
     End Sub
-    Private Sub OnLanguageOption2Click(sender As Object, e As EventArgs)
+    Private Sub OnLanguageSimplifiedChineseClick(sender As Object, e As EventArgs)
         LanguageUIReadFile(sender.ToString)
     End Sub
-    Private Sub OnLanguageOption3Click(sender As Object, e As EventArgs)
+    Private Sub OnLanguageSpanishClick(sender As Object, e As EventArgs)
         LanguageUIReadFile(sender.ToString)
     End Sub
-    Private Sub OnLanguageOption4Click(sender As Object, e As EventArgs)
+    Private Sub OnLanguageTraditionalChineseClick(sender As Object, e As EventArgs)
         LanguageUIReadFile(sender.ToString)
     End Sub
     Private Sub OnOpenLyricsMenuClick(sender As Object, e As EventArgs)
@@ -557,7 +557,7 @@ err:
         If buttonRepeat.Text = StringDecoder.GetString(313387335) + CodeTable.Labels(CodeTable.Code11) Then _currentTrackIndex = listBoxBookmarks.SelectedIndex
     End Sub
     Private Sub OnLinkLabelClicked(sender As Object, e As LinkLabelLinkClickedEventArgs)
-        ShowAboutWindow()
+        ShowDownloadDictationMaterial()
     End Sub
     Public Sub buynow()
         System.Diagnostics.Process.Start(GlobalState.CachePath)

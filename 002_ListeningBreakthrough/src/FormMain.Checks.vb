@@ -363,7 +363,7 @@ L0:
         webBrowserAdsCheck.Navigate(GlobalState.ReadmePath)
     End Sub
 
-    Private Sub OnPositionTimerTick2(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnNextClipClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
         If buttonRepeat.Text = StringDecoder.GetString(313387335) & CodeTable.Labels(CInt(CodeTable.Code11)) Then
             OnPlayToggleClick(buttonRepeat, New System.EventArgs)
         End If

@@ -446,29 +446,29 @@ Partial Public Class FormMain
         'handlers
         '
         AddHandler menuFileOpenDictationMaterial.Click, AddressOf OnOpenFileClick
-        AddHandler menuFileDownloadDictationMaterial.Click, AddressOf OnHelpClick
+        AddHandler menuFileDownloadDictationMaterial.Click, AddressOf OnDownloadDictationMaterialClick
         AddHandler linkLabelDownloadDictationMaterial.LinkClicked, AddressOf OnLinkLabelClicked
         AddHandler menuFileImportBookmark.Click, AddressOf OnLoadPlaylistClick
         AddHandler menuFileExportBookmarkAs.Click, AddressOf OnSavePlaylistAsClick
         AddHandler menuFileOpenDictation.Click, AddressOf OnOpenLyricsMenuClick
         AddHandler menuFileSaveDictationAs.Click, AddressOf OnSaveLyricsClick
-        AddHandler menuFileLanguageEnglish.Click, AddressOf OnLanguageOption1Click
-        AddHandler menuFileLanguageSimplifiedChinese.Click, AddressOf OnLanguageOption2Click
-        AddHandler menuFileLanguageSpanish.Click, AddressOf OnLanguageOption3Click
-        AddHandler menuFileLanguageTraditionalChinese.Click, AddressOf OnLanguageOption4Click
+        AddHandler menuFileLanguageEnglish.Click, AddressOf OnLanguageEnglishClick
+        AddHandler menuFileLanguageSimplifiedChinese.Click, AddressOf OnLanguageSimplifiedChineseClick
+        AddHandler menuFileLanguageSpanish.Click, AddressOf OnLanguageSpanishClick
+        AddHandler menuFileLanguageTraditionalChinese.Click, AddressOf OnLanguageTraditionalChineseClick
         AddHandler menuFileExit.Click, AddressOf OnExitClick
-        AddHandler menuHelpOnline.Click, AddressOf OnOpenFirstLinkClick
-        AddHandler menuHelpForum.Click, AddressOf OnOpenSecondLinkClick
-        AddHandler menuHelpAppSite.Click, AddressOf OnOpenThirdLinkClick
-        AddHandler menuCompanyName.Click, AddressOf OnOpenFourthLinkClick
+        AddHandler menuHelpOnline.Click, AddressOf OnHelpOnlineClick
+        AddHandler menuHelpForum.Click, AddressOf OnForumClick
+        AddHandler menuHelpAppSite.Click, AddressOf OnAppSiteClick
+        AddHandler menuCompanyName.Click, AddressOf OnCompanyNameClick
         AddHandler menuHelpBuyNow.Click, AddressOf OnBuyNowClick
         AddHandler menuHelpActivate.Click, AddressOf OnRegisterClick
-        AddHandler menuHelpFreeActivate.Click, AddressOf OnActivateClick
-        AddHandler menuHelpDeactivate.Click, AddressOf OnAboutClick
-        AddHandler menuHelpCheckUpdate.Click, AddressOf OnOptionsClick
+        AddHandler menuHelpFreeActivate.Click, AddressOf OnFreeActivateClick
+        AddHandler menuHelpDeactivate.Click, AddressOf OnDeactivateClick
+        AddHandler menuHelpCheckUpdate.Click, AddressOf OnCheckUpdateClick
         AddHandler menuHelpAbout.Click, AddressOf OnAboutMenuClick
         AddHandler menuBookmarkRepeat.Click, AddressOf PlaySelectedTrack
-        AddHandler menuBookmarkAddNote.Click, AddressOf OnOptionsClick2
+        AddHandler menuBookmarkAddNote.Click, AddressOf OnAddNoteClick
         AddHandler menuBookmarkUp.Click, AddressOf OnMoveUpClick
         AddHandler menuBookmarkDown.Click, AddressOf OnMoveDownClick
         AddHandler menuBookmarkClear.Click, AddressOf ConfirmClearPlaylist
@@ -481,19 +481,19 @@ Partial Public Class FormMain
         AddHandler listBoxBookmarks.Click, AddressOf OnListBoxClick
         AddHandler listBoxBookmarks.MouseUp, AddressOf OnPlaylistMouseUp
         AddHandler listBoxBookmarks.KeyDown, AddressOf OnPlaylistKeyDown
-        AddHandler buttonStartPosition.Click, AddressOf OnStartMarkerTick
-        AddHandler buttonStartToLeft.Click, AddressOf OnPlaylistOpenClick
-        AddHandler buttonStartToLeft.KeyPress, AddressOf OnKeyPressOpen
+        AddHandler buttonStartPosition.Click, AddressOf OnStartPositionClick
+        AddHandler buttonStartToLeft.Click, AddressOf OnRetractStartClick
+        AddHandler buttonStartToLeft.KeyPress, AddressOf OnRetractStartKeyPress
         AddHandler buttonStartToRight.Click, AddressOf OnAdvanceStartClick
         AddHandler buttonStartToRight.KeyPress, AddressOf OnAdvanceStartKeyPress
-        AddHandler buttonEndPosition.Click, AddressOf OnEndMarkerTick
+        AddHandler buttonEndPosition.Click, AddressOf OnEndPositionClick
         AddHandler buttonEndToLeft.Click, AddressOf OnRetractEndClick
         AddHandler buttonEndToLeft.KeyPress, AddressOf OnRetractEndKeyPress
         AddHandler buttonEndToRight.Click, AddressOf OnAdvanceEndClick
         AddHandler buttonEndToRight.KeyPress, AddressOf OnAdvanceEndKeyPress
         AddHandler buttonRepeat.Click, AddressOf OnPlayToggleClick
         AddHandler timerRepeat.Tick, AddressOf OnPlaybackTick
-        AddHandler buttonNextClip.Click, AddressOf OnPositionTimerTick2
+        AddHandler buttonNextClip.Click, AddressOf OnNextClipClick
         AddHandler buttonPlay.Click, AddressOf OnPlayPauseClick
         AddHandler buttonStop.Click, AddressOf OnStopClick
         AddHandler numericUpDownPlayingSpeed.ValueChanged, AddressOf OnRateChanged

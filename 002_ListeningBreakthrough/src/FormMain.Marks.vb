@@ -345,21 +345,21 @@ Partial Public Class FormMain
         GlobalState.Connection.DataPath = GlobalState.Connection.AppPath + StringDecoder.GetString(313387029)
 
     End Sub
-    Private Sub OnOptionsClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnCheckUpdateClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
         FormUpdate.ShowDialog()
     End Sub
-    Private Sub OnOpenFirstLinkClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnHelpOnlineClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
         System.Diagnostics.Process.Start(GlobalState.ArchivePath)
     End Sub
 
-    Private Sub OnOpenSecondLinkClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnForumClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
         System.Diagnostics.Process.Start(GlobalState.HelpPath)
     End Sub
-    Private Sub OnAboutClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnDeactivateClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
         FormDeactivate.ShowDialog()
     End Sub
 
-    Private Sub OnOpenThirdLinkClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnAppSiteClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
         System.Diagnostics.Process.Start(GlobalState.DocumentPath)
     End Sub
     Private Sub OnBuyNowClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
@@ -368,23 +368,23 @@ Partial Public Class FormMain
 
 
     Private Sub OnRegisterClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        ' This is the only difference from OnActivateClick: both open Form8, so the flag must be
+        ' This is the only difference from OnFreeActivateClick: both open FormActivate, so the flag must be
         ' set before Show.
         GlobalState.IsEnabled = False
-        ' Show is non-modal, so this handler returns while Form8 stays open.
+        ' Show is non-modal, so this handler returns while FormActivate stays open.
         FormActivate.Show()
 
     End Sub
-    Private Sub OnHelpClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnDownloadDictationMaterialClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
 
         FormDownloadDictationMaterial.Show()
     End Sub
-    Private Sub OnActivateClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnFreeActivateClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
 
         GlobalState.IsEnabled = True
         FormActivate.Show()
     End Sub
-    Private Sub OnOpenFourthLinkClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnCompanyNameClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
         System.Diagnostics.Process.Start(GlobalState.IconPath)
     End Sub
     ''' <summary>

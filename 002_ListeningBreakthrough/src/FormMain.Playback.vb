@@ -87,7 +87,7 @@ Partial Public Class FormMain
         End If
     End Sub
     '播放器
-    Private Sub OnStartMarkerTick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnStartPositionClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
         ' currentPosition is read only while paused or playing.
         If axWindowsMediaPlayer.playState = WMPLib.WMPPlayState.wmppsPaused Or axWindowsMediaPlayer.playState = WMPLib.WMPPlayState.wmppsPlaying Then
             GlobalState.StartPosition = axWindowsMediaPlayer.Ctlcontrols.currentPosition
@@ -101,7 +101,7 @@ Partial Public Class FormMain
             End If
         End If
     End Sub
-    Private Sub OnEndMarkerTick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnEndPositionClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
         If axWindowsMediaPlayer.playState = WMPLib.WMPPlayState.wmppsPaused Or axWindowsMediaPlayer.playState = WMPLib.WMPPlayState.wmppsPlaying Then
             GlobalState.EndPosition = axWindowsMediaPlayer.Ctlcontrols.currentPosition
             labelEndPosition.Text = FormatTime(CDec(GlobalState.EndPosition))
@@ -417,7 +417,7 @@ cwcw3:
     Private Sub OnAboutMenuClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
         My.Forms.FormAbout.Show()
     End Sub
-    Private Sub ShowAboutWindow()
+    Private Sub ShowDownloadDictationMaterial()
         My.Forms.FormDownloadDictationMaterial.Show()
     End Sub
     Private Sub OnPaintPendingLayout(ByVal e As Object, ByVal s As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
@@ -472,10 +472,10 @@ cwcw3:
         Me.linkLabelDownloadDictationMaterial.Left = Me.labelTextBoxDictationVisible.Left - Me.linkLabelDownloadDictationMaterial.Width
         Me.webBrowserAdsPlay.Left = GlobalState.DefaultLimit
     End Sub
-    Private Sub OnPlaylistOpenClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnRetractStartClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
         RetractStart()
     End Sub
-    Private Sub OnKeyPressOpen(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub OnRetractStartKeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
         RetractStart()
     End Sub
 End Class
