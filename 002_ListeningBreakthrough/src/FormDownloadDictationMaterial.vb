@@ -26,8 +26,8 @@ Public Class FormDownloadDictationMaterial
     Private str_Save As String
 
     Private Sub SetLanguage()
-        Me.Text = CodeTable.Labels(CInt(CodeTable.Code26))
-        ButtonRefresh.Text = str_Save & CodeTable.Labels(CInt(CodeTable.Code91))
+        Me.Text = CodeTable.Labels(CodeTable.Code26)
+        ButtonRefresh.Text = str_Save & CodeTable.Labels(CodeTable.Code91)
     End Sub
 
     Private Sub ButtonRefresh_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonRefresh.Click

@@ -272,7 +272,7 @@ L0:
 
     Private Sub OnPlayStateChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
         If axWindowsMediaPlayer.playState = WMPPlayState.wmppsStopped Then
-            If buttonRepeat.Text = StringDecoder.GetString(313387335) & CodeTable.Labels(CInt(CodeTable.Code11)) And Not (_stopRequest = StringDecoder.GetString(313382550)) Then
+            If buttonRepeat.Text = StringDecoder.GetString(313387335) & CodeTable.Labels(CodeTable.Code11) And Not (_stopRequest = StringDecoder.GetString(313382550)) Then
                 axWindowsMediaPlayer.Ctlcontrols.currentPosition = GlobalState.StartPosition
                 axWindowsMediaPlayer.settings.rate = CDbl(1 + numericUpDownPlayingSpeed.Value / 10)
                 axWindowsMediaPlayer.Ctlcontrols.play()
@@ -288,7 +288,7 @@ L0:
             buttonStop.Image = ImageResources.LoadBitmap12()
             buttonPlay.Image = ImageResources.LoadBitmap14()
             timerRepeat.Enabled = False
-            buttonRepeat.Text = StringDecoder.GetString(313387335) & CodeTable.Labels(CInt(CodeTable.Code52))
+            buttonRepeat.Text = StringDecoder.GetString(313387335) & CodeTable.Labels(CodeTable.Code52)
             buttonRepeat.BackColor = Color.Transparent
             buttonRepeat.ForeColor = Color.Black
             If listBoxBookmarks.Items.Count > 0 Then
@@ -364,7 +364,7 @@ L0:
     End Sub
 
     Private Sub OnNextClipClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        If buttonRepeat.Text = StringDecoder.GetString(313387335) & CodeTable.Labels(CInt(CodeTable.Code11)) Then
+        If buttonRepeat.Text = StringDecoder.GetString(313387335) & CodeTable.Labels(CodeTable.Code11) Then
             OnPlayToggleClick(buttonRepeat, New System.EventArgs)
         End If
         If GlobalState.EndPosition + 0.1 >= axWindowsMediaPlayer.currentMedia.duration Then

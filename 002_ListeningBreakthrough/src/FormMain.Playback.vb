@@ -75,16 +75,14 @@ Partial Public Class FormMain
     End Sub
     Public Sub ToPlay(ByRef tmpFileURL As String)
         On Error Resume Next
-        If 1 = 1 Then
-            ' The path is kept so OnPlayToggleClick can restart the file after playback stops.
-            GlobalState.MediaFile = tmpFileURL
-            axWindowsMediaPlayer.Visible = True
-            axWindowsMediaPlayer.URL = tmpFileURL
-            axWindowsMediaPlayer.Ctlcontrols.play()
-            ' The rate is set after play(). Speed value 5 gives 1.5 and -3 gives 0.7. With On
-            ' Error Resume Next, a failing step is skipped and the rest still run.
-            axWindowsMediaPlayer.settings.rate = 1 + (numericUpDownPlayingSpeed.Value / 10)
-        End If
+        ' The path is kept so OnPlayToggleClick can restart the file after playback stops.
+        GlobalState.MediaFile = tmpFileURL
+        axWindowsMediaPlayer.Visible = True
+        axWindowsMediaPlayer.URL = tmpFileURL
+        axWindowsMediaPlayer.Ctlcontrols.play()
+        ' The rate is set after play(). Speed value 5 gives 1.5 and -3 gives 0.7. With On
+        ' Error Resume Next, a failing step is skipped and the rest still run.
+        axWindowsMediaPlayer.settings.rate = 1 + (numericUpDownPlayingSpeed.Value / 10)
     End Sub
     '播放器
     Private Sub OnStartPositionClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
