@@ -48,33 +48,33 @@ Partial Public Class FormMain
         If File.Exists(GlobalState.MediaFile) = False Then Exit Sub
         If listBoxBookmarks.Items.Count = 0 Then Exit Sub
         If listBoxBookmarks.SelectedIndex < 0 Then Exit Sub
-        Dim song_searchue As String
-        song_searchue = listBoxBookmarks.Text
+        Dim rowTimes As String
+        rowTimes = listBoxBookmarks.Text
         ' Every list item carries a 3-character marker prefix, followed by a fixed 21-character
         ' field holding the start and end times. An item shorter than 24 characters throws here.
-        song_searchue = song_searchue.Substring(3, 21)
-        Dim mysepoint As Integer
-        Dim mystrString As String
-        Dim mystrString2 As String
+        rowTimes = rowTimes.Substring(3, 21)
+        Dim separatorIndex As Integer
+        Dim startText As String
+        Dim endText As String
         ' If the separator is missing, IndexOf gives -1 and the Substring below throws.
-        mysepoint = song_searchue.IndexOf(StringDecoder.GetString(313379635))
-        mystrString = song_searchue.Substring(0, mysepoint)
-        mystrString2 = song_searchue.Substring(mysepoint + 1)
-        GlobalState.StartPosition = Convert.ToDouble(ParseTime(mystrString))
-        labelStartPosition.Text = mystrString
-        GlobalState.EndPosition = Convert.ToDouble(ParseTime(mystrString2))
-        labelEndPosition.Text = mystrString2
+        separatorIndex = rowTimes.IndexOf(StringDecoder.GetString(313379635))
+        startText = rowTimes.Substring(0, separatorIndex)
+        endText = rowTimes.Substring(separatorIndex + 1)
+        GlobalState.StartPosition = Convert.ToDouble(ParseTime(startText))
+        labelStartPosition.Text = startText
+        GlobalState.EndPosition = Convert.ToDouble(ParseTime(endText))
+        labelEndPosition.Text = endText
         buttonRepeat.Text = StringDecoder.GetString(313387335) + CodeTable.Labels(CodeTable.Code11)
         buttonRepeat.BackColor = Color.Blue
         buttonRepeat.ForeColor = Color.Yellow
         axWindowsMediaPlayer.Ctlcontrols.currentPosition = GlobalState.StartPosition
         _currentTrackIndex = listBoxBookmarks.SelectedIndex
-        Dim jiaru As Integer
+        Dim rowIndex As Integer
         ' Every item's prefix is reset to three spaces, and then only the playing item gets the
         ' marker. Other code strips exactly 3 characters with Substring(3), so the prefix must
         ' stay 3 characters long.
-        For jiaru = 0 To listBoxBookmarks.Items.Count - 1
-            listBoxBookmarks.Items(jiaru) = Space(3) + listBoxBookmarks.Items(jiaru).ToString.Substring(3)
+        For rowIndex = 0 To listBoxBookmarks.Items.Count - 1
+            listBoxBookmarks.Items(rowIndex) = Space(3) + listBoxBookmarks.Items(rowIndex).ToString.Substring(3)
         Next
         listBoxBookmarks.SelectedIndex = _currentTrackIndex
         listBoxBookmarks.Items(_currentTrackIndex) = Space(1) + StringDecoder.GetString(313387388) + Space(1) + listBoxBookmarks.Items(_currentTrackIndex).ToString.Substring(3)
@@ -312,26 +312,26 @@ Partial Public Class FormMain
         End If
         WriteAsFileDialogSaveFlie = Nothing
     End Sub
-    Public Sub LanguageUIReadFile(ByVal UILlan_Str As String)
+    Public Sub LanguageUIReadFile(ByVal languageName As String)
         On Error GoTo ERRORHAPPEND
-        _languageFilePath = Application.StartupPath + StringDecoder.GetString(313387956) + UILlan_Str + StringDecoder.GetString(313387993)
+        _languageFilePath = Application.StartupPath + StringDecoder.GetString(313387956) + languageName + StringDecoder.GetString(313387993)
         Dim i As Integer
         i = 1
-        Dim filepath As New System.IO.StreamReader(_languageFilePath, System.Text.Encoding.Unicode)
+        Dim languageReader As New System.IO.StreamReader(_languageFilePath, System.Text.Encoding.Unicode)
         ' Lines fill Labels from index 1 onward. Peek returns -1 at end of file, so reading also
         ' stops early at a NUL character.
-        While filepath.Peek() > 0
-            CodeTable.Labels(i) = filepath.ReadLine
+        While languageReader.Peek() > 0
+            CodeTable.Labels(i) = languageReader.ReadLine
             i = i + 1
         End While
-        filepath.Close()
-        filepath = Nothing
+        languageReader.Close()
+        languageReader = Nothing
         ApplyLabelTexts()
         LayoutControls()
         ' The language choice is saved only after the file has loaded and the labels have been
         ' applied. Any error jumps to the end and skips the save.
         If Not Directory.Exists(GlobalState.LicenseKey) Then Directory.CreateDirectory(GlobalState.LicenseKey)
-        File.WriteAllText(GlobalState.LicenseKey + StringDecoder.GetString(313381073), UILlan_Str, System.Text.Encoding.Unicode)
+        File.WriteAllText(GlobalState.LicenseKey + StringDecoder.GetString(313381073), languageName, System.Text.Encoding.Unicode)
 ERRORHAPPEND:
     End Sub
     Private Sub OnLanguageEnglishClick(sender As Object, e As EventArgs)
@@ -513,7 +513,7 @@ ERRORHAPPEND:
         End If
     End Sub
     Private Sub OnPathMouseDown(sender As Object, e As MouseEventArgs)
-        Dim MyLyriceListName As String
+        Dim folderPath As String
         On Error GoTo err
         If labelDictationMaterial.Text.Length = 0 Then Exit Sub
         If e.Button = System.Windows.Forms.MouseButtons.Right Then
@@ -521,13 +521,13 @@ ERRORHAPPEND:
             ' On a right click, the text up to the last separator is opened through Shell, but
             ' only if that directory exists. Errors are ignored.
             For i = labelDictationMaterial.Text.Length - 1 To 0 Step -1
-                MyLyriceListName = labelDictationMaterial.Text.Substring(i, 1)
-                If MyLyriceListName = StringDecoder.GetString(313387037) Then
-                    MyLyriceListName = labelDictationMaterial.Text.Substring(0, i)
+                folderPath = labelDictationMaterial.Text.Substring(i, 1)
+                If folderPath = StringDecoder.GetString(313387037) Then
+                    folderPath = labelDictationMaterial.Text.Substring(0, i)
                     Exit For
                 End If
             Next i
-            If Directory.Exists(MyLyriceListName) Then Shell(StringDecoder.GetString(313388026) + MyLyriceListName, AppWinStyle.NormalFocus)
+            If Directory.Exists(folderPath) Then Shell(StringDecoder.GetString(313388026) + folderPath, AppWinStyle.NormalFocus)
         End If
 err:
     End Sub
