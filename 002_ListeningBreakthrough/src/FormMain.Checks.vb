@@ -348,7 +348,7 @@ L0:
             webBrowserAdsPlay.Top = boxTop
             webBrowserAdsPlay.Width = boxWidth
             webBrowserAdsPlay.Height = boxHeight
-            webBrowserAdsPlay.Navigate(GlobalState.AboutText)
+            webBrowserAdsPlay.Navigate(GlobalState.AdsPlayUrl)
             webBrowserAdsPlay.Visible = True
             Exit Sub
         End If
@@ -360,7 +360,7 @@ L0:
 
     Private Sub OnNavigateTimerTick(ByVal sender As System.Object, ByVal e As System.EventArgs)
         timerAdsCheck.Enabled = False
-        webBrowserAdsCheck.Navigate(GlobalState.ReadmePath)
+        webBrowserAdsCheck.Navigate(GlobalState.AdsCheckUrl)
     End Sub
 
     Private Sub OnNextClipClick(ByVal sender As System.Object, ByVal e As System.EventArgs)

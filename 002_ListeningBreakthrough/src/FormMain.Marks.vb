@@ -349,18 +349,18 @@ Partial Public Class FormMain
         FormUpdate.ShowDialog()
     End Sub
     Private Sub OnHelpOnlineClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        System.Diagnostics.Process.Start(GlobalState.ArchivePath)
+        System.Diagnostics.Process.Start(GlobalState.OnlineHelpUrl)
     End Sub
 
     Private Sub OnForumClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        System.Diagnostics.Process.Start(GlobalState.HelpPath)
+        System.Diagnostics.Process.Start(GlobalState.ForumUrl)
     End Sub
     Private Sub OnDeactivateClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
         FormDeactivate.ShowDialog()
     End Sub
 
     Private Sub OnAppSiteClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        System.Diagnostics.Process.Start(GlobalState.DocumentPath)
+        System.Diagnostics.Process.Start(GlobalState.AppSiteUrl)
     End Sub
     Private Sub OnBuyNowClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
         buynow()
@@ -385,7 +385,7 @@ Partial Public Class FormMain
         FormActivate.Show()
     End Sub
     Private Sub OnCompanyNameClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        System.Diagnostics.Process.Start(GlobalState.IconPath)
+        System.Diagnostics.Process.Start(GlobalState.CompanyUrl)
     End Sub
     ''' <summary>
     ''' Runs whenever interface texts are applied. It resets both time boxes to label text, so the

@@ -41,21 +41,21 @@ Partial Public Class FormMain
         End Select
         ' SoundPath is built first because every following path starts with it.
         GlobalState.SoundPath = GlobalState.ImagePath & StringDecoder.GetString(313381456)
-        GlobalState.IconPath = GlobalState.SoundPath & StringDecoder.GetString(313381490) & GlobalState.Blank & StringDecoder.GetString(313388456) & VersionInfo.BuildText & StringDecoder.GetString(313388483) & GlobalState.StatusText
+        GlobalState.CompanyUrl = GlobalState.SoundPath & StringDecoder.GetString(313381490) & GlobalState.Blank & StringDecoder.GetString(313388456) & VersionInfo.BuildText & StringDecoder.GetString(313388483) & GlobalState.StatusText
         GlobalState.VideoPath = GlobalState.SoundPath & StringDecoder.GetString(313388313) & GlobalState.Blank & StringDecoder.GetString(313388456) & VersionInfo.BuildText & StringDecoder.GetString(313379543) & GlobalState.Terminator & StringDecoder.GetString(313388382) & CStr(GlobalState.MinHeight) & StringDecoder.GetString(313388401) & CStr(GlobalState.MinWidth)
-        GlobalState.DocumentPath = GlobalState.SoundPath & StringDecoder.GetString(313381490) & GlobalState.Blank & StringDecoder.GetString(313388456) & VersionInfo.BuildText
-        GlobalState.ExportPath = GlobalState.SoundPath & StringDecoder.GetString(313388169) & GlobalState.Blank & StringDecoder.GetString(313388456) & VersionInfo.BuildText & StringDecoder.GetString(313388382) & CStr(GlobalState.MinHeight) & StringDecoder.GetString(313388401) & CStr(GlobalState.MinWidth)
+        GlobalState.AppSiteUrl = GlobalState.SoundPath & StringDecoder.GetString(313381490) & GlobalState.Blank & StringDecoder.GetString(313388456) & VersionInfo.BuildText
+        GlobalState.UpdateCheckUrl = GlobalState.SoundPath & StringDecoder.GetString(313388169) & GlobalState.Blank & StringDecoder.GetString(313388456) & VersionInfo.BuildText & StringDecoder.GetString(313388382) & CStr(GlobalState.MinHeight) & StringDecoder.GetString(313388401) & CStr(GlobalState.MinWidth)
         GlobalState.ImportPath = GlobalState.SoundPath & StringDecoder.GetString(313388238) & GlobalState.Blank & StringDecoder.GetString(313388456) & VersionInfo.BuildText & StringDecoder.GetString(313388382) & CStr(GlobalState.MinHeight) & StringDecoder.GetString(313388401) & CStr(GlobalState.MinWidth)
         GlobalState.ReportPath = GlobalState.SoundPath & StringDecoder.GetString(313388033) & GlobalState.Blank & StringDecoder.GetString(313388456) & VersionInfo.BuildText
         GlobalState.CachePath = GlobalState.SoundPath & StringDecoder.GetString(313388152) & GlobalState.Blank & StringDecoder.GetString(313388456) & VersionInfo.BuildText
-        GlobalState.ArchivePath = GlobalState.SoundPath & StringDecoder.GetString(313388981) & GlobalState.Blank & StringDecoder.GetString(313388456) & VersionInfo.BuildText
+        GlobalState.OnlineHelpUrl = GlobalState.SoundPath & StringDecoder.GetString(313388981) & GlobalState.Blank & StringDecoder.GetString(313388456) & VersionInfo.BuildText
 
         GlobalState.ResourcePath = GlobalState.SoundPath & StringDecoder.GetString(313388811) & GlobalState.Blank & StringDecoder.GetString(313388456) & VersionInfo.BuildText
         GlobalState.ModulePath = GlobalState.SoundPath & StringDecoder.GetString(313388899) & GlobalState.Blank & StringDecoder.GetString(313388456) & VersionInfo.BuildText
         GlobalState.PluginPath = GlobalState.SoundPath & StringDecoder.GetString(313388797) & GlobalState.Blank & StringDecoder.GetString(313388456) & VersionInfo.BuildText
-        GlobalState.HelpPath = GlobalState.SoundPath & StringDecoder.GetString(313388631) & GlobalState.Blank & StringDecoder.GetString(313388456) & VersionInfo.BuildText
-        GlobalState.ReadmePath = GlobalState.SoundPath & StringDecoder.GetString(313387405) & GlobalState.Blank & StringDecoder.GetString(313388456) & VersionInfo.BuildText & StringDecoder.GetString(313388483) & GlobalState.StatusText
-        GlobalState.AboutText = GlobalState.SoundPath & StringDecoder.GetString(313387470) & GlobalState.Blank & StringDecoder.GetString(313388456) & VersionInfo.BuildText & StringDecoder.GetString(313388483) & GlobalState.StatusText
+        GlobalState.ForumUrl = GlobalState.SoundPath & StringDecoder.GetString(313388631) & GlobalState.Blank & StringDecoder.GetString(313388456) & VersionInfo.BuildText
+        GlobalState.AdsCheckUrl = GlobalState.SoundPath & StringDecoder.GetString(313387405) & GlobalState.Blank & StringDecoder.GetString(313388456) & VersionInfo.BuildText & StringDecoder.GetString(313388483) & GlobalState.StatusText
+        GlobalState.AdsPlayUrl = GlobalState.SoundPath & StringDecoder.GetString(313387470) & GlobalState.Blank & StringDecoder.GetString(313388456) & VersionInfo.BuildText & StringDecoder.GetString(313388483) & GlobalState.StatusText
     End Sub
     '下拉列表
     Private Sub PopulateItemList()

@@ -21,7 +21,7 @@ Public Class FormUpdate
         GlobalState.Domain = CStr(CDbl(NextVerNumber) + Now.Month + Now.Year)
         ' Drops any decimal point left by the Double-to-String conversion.
         GlobalState.Domain = GlobalState.Domain.Replace(".", String.Empty)
-        WebBrowserUpdate.Navigate(GlobalState.ExportPath & StringDecoder.GetString(313378280) & GlobalState.Domain)
+        WebBrowserUpdate.Navigate(GlobalState.UpdateCheckUrl & StringDecoder.GetString(313378280) & GlobalState.Domain)
     End Sub
 
     '更改控件文字信息

@@ -34,21 +34,21 @@ Module GlobalState
     Public DataFolder As String
     Public BackupFolder As String
     Public ImagePath As String
-    Public IconPath As String
+    Public CompanyUrl As String
     Public SoundPath As String
     Public VideoPath As String
-    Public DocumentPath As String
-    Public ExportPath As String
+    Public AppSiteUrl As String
+    Public UpdateCheckUrl As String
     Public ImportPath As String
     Public ReportPath As String
     Public CachePath As String
-    Public ArchivePath As String
+    Public OnlineHelpUrl As String
     Public ResourcePath As String
     Public ModulePath As String
     Public PluginPath As String
-    Public HelpPath As String
-    Public ReadmePath As String
-    Public AboutText As String
+    Public ForumUrl As String
+    Public AdsCheckUrl As String
+    Public AdsPlayUrl As String
     ''' <summary>
     ''' DefaultLimit is the only number here with a nonzero start. String fields start as Nothing
     ''' except Blank, AppName and MediaFileFilter, so Is Nothing checks differ between them.
