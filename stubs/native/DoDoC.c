@@ -1,4 +1,4 @@
-/* Stands in for DoDoC.dll's cpuInfo (DllImport in 001_MelveTix/src/CSNOFunction.cs).
+/* Stands in for DoDoC.dll's cpuInfo (DllImport in MelveTix/src/CSNOFunction.cs).
    Returns the first processor's identity from /proc/cpuinfo: vendor, family,
    model, stepping and model name joined with spaces, in malloc'ed memory (the
    runtime frees a returned string). Never NULL: empty text when unreadable. */
