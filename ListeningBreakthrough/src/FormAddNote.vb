@@ -34,12 +34,12 @@ Public Class FormAddNote
     ''' <summary>
     ''' Writes the entry back at index GlobalState.SelectedBookmarkIndex; on error shows it and returns False.
     ''' </summary>
-    Private Function CorrectListbox() As Boolean
+    Private Function WriteNoteToBookmarkList() As Boolean
         ' Return True On Success
         Dim LabelText As String
         Dim NoteText As String
         ' Default Return Value
-        CorrectListbox = True
+        WriteNoteToBookmarkList = True
         On Error GoTo ErrorHandler
         LabelText = BookmarkTextLabel.Text
         NoteText = Trim$(NoteTextBox.Text)
@@ -50,13 +50,13 @@ Public Class FormAddNote
         Exit Function
 ErrorHandler:
         ' Return False
-        CorrectListbox = False
+        WriteNoteToBookmarkList = False
         MessageBox.Show(Err.Number & " - " & Err.Description, GlobalState.Banner)
     End Function
 
     Private Sub OkButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OkButton.Click
         ' The dialog stays open when the write fails.
-        If CorrectListbox() Then Me.Close()
+        If WriteNoteToBookmarkList() Then Me.Close()
     End Sub
 
     Private Sub CloseButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CloseButton.Click
@@ -66,7 +66,7 @@ ErrorHandler:
 
     Private Sub ApplyButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ApplyButton.Click
         ' Apply stays enabled after a failed write so it can be retried.
-        If CorrectListbox() Then ApplyButton.Enabled = False Else ApplyButton.Enabled = True
+        If WriteNoteToBookmarkList() Then ApplyButton.Enabled = False Else ApplyButton.Enabled = True
     End Sub
 
     ''' <summary>

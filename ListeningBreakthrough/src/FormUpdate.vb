@@ -7,18 +7,18 @@ Public Class FormUpdate
         ChangeControlText()
     End Sub
 
-    Private O_StartTime As Date
+    Private CheckStartTime As Date
 
     '开始检查软件更新
     Private Sub ButtonCheckUpdate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonCheckUpdate.Click
-        O_StartTime = Now
+        CheckStartTime = Now
         Timer1.Enabled = True
         ' Joins millisecond, second, minute, hour and day as text. For example, 5, 7, 3, 14 and 2
-        ' give "5731422". Month and year are then added numerically, so the value follows the
+        ' give "573142". Month and year are then added numerically, so the value follows the
         ' clock.
-        Dim NextVerNumber As String = Now.Millisecond
-        NextVerNumber &= Now.Second & Now.Minute & Now.Hour & Now.Day
-        GlobalState.Domain = CStr(CDbl(NextVerNumber) + Now.Month + Now.Year)
+        Dim RandomDigits As String = Now.Millisecond
+        RandomDigits &= Now.Second & Now.Minute & Now.Hour & Now.Day
+        GlobalState.Domain = CStr(CDbl(RandomDigits) + Now.Month + Now.Year)
         ' Drops any decimal point left by the Double-to-String conversion.
         GlobalState.Domain = GlobalState.Domain.Replace(".", String.Empty)
         WebBrowserUpdate.Navigate(GlobalState.UpdateCheckUrl & StringDecoder.GetString(313378280) & GlobalState.Domain)
@@ -32,8 +32,7 @@ Public Class FormUpdate
     End Sub
 
     Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
-        LabelTime.Text = DateDiff(DateInterval.Second, O_StartTime, Now)
-        LabelTime.Text &= String.Empty
+        LabelTime.Text = DateDiff(DateInterval.Second, CheckStartTime, Now)
     End Sub
 
     Private Sub WebBrowserUpdate_DocumentCompleted(ByVal sender As Object, ByVal e As System.Windows.Forms.WebBrowserDocumentCompletedEventArgs) Handles WebBrowserUpdate.DocumentCompleted
